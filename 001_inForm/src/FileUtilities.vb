@@ -987,7 +987,7 @@ there_is_a_weird_radiobutton_in_the_form:
                             ' generatecontrolsxml reads on the next save.
                             If Not IsNothing(target_cell) Then target_cell.Tag = my_panel_combobox
                             Main_Form.comingfromformload = True
-                            CType(my_panel_combobox.ComboBox1, ComboBox).Text = ControlType
+                            CType(my_panel_combobox, ComboBox).Text = ControlType
 
 
                             r.Read()
@@ -1496,7 +1496,7 @@ there_is_a_weird_radiobutton_in_the_form:
                                         pcb.meloadedyet = True
                                         pcb.bblength = r.Value
                                         pcb.bbtype = "Horizontal Spacer"
-                                        CType(pcb.ComboBox1, System.Windows.Forms.ComboBox).Text = "Horizontal Spacer"
+                                        CType(pcb, System.Windows.Forms.ComboBox).Text = "Horizontal Spacer"
                                     End If
                                 End If
                                 r.Read()

@@ -308,7 +308,7 @@ Partial Public Class Main_Form
 
         ' Prompts only for a user-driven change. It does not prompt while a file is loading, on
         ' the first selection, or when the index did not change.
-        If (Not fileload_mode And DeviceChoise_OldSelectedIndex IsNot Nothing) And (cb_DeviceChoise.SelectedIndex <> DeviceChoise_OldSelectedIndex) Then
+        If (Not inFormNameBox.fileload_mode And DeviceChoise_OldSelectedIndex IsNot Nothing) And (cb_DeviceChoise.SelectedIndex <> DeviceChoise_OldSelectedIndex) Then
             If MsgBox("If you choose the different device, the form will be resized and the formatting will be changed. " & vbCrLf & _
                       "In addition, if you have additional columns that are not in the new device profile they will be deleted. " & vbCrLf & _
                       "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation) = MsgBoxResult.No Then

@@ -606,6 +606,7 @@ Partial Public Class Main_Form
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        Lookuptablebinds = New BindingSource(lookuptablecoll, "")
         optiongroups = New ListBox
         Tables = New Dictionary(Of String, SplitterTable.Table)
         Tables.Add(CStr(cb_Screens.Items(0)), Table1)

@@ -468,6 +468,26 @@ Partial Public Class Main_Form
         Return False
     End Function
 
+    ''' <summary>
+    ''' The name of a control bound to tbl with this filter order, or Nothing. Order 0 is no filter
+    ''' and is never taken.
+    ''' </summary>
+    Public Function samefiltercontolname(ByVal tbl As LookupTable, ByVal order As Integer) As String
+        If order = 0 Then Return Nothing
+        For Index As Integer = 0 To Table1.RowsCount - 1
+            For Index2 As Integer = 0 To Table1.ColsCount - 1
+                Dim curcell As TableCell = Table1.GetCell(Index, Index2)
+                If curcell IsNot Nothing AndAlso curcell.Control IsNot Nothing Then
+                    Dim tag As panel_combobox = CType(curcell.Tag, panel_combobox)
+                    If tbl.Equals(tag.bbLookupTable) AndAlso tag.bbLookupTableFilter = order Then
+                        Return tag.bbname
+                    End If
+                End If
+            Next
+        Next
+        Return Nothing
+    End Function
+
     Public Sub RemoveLookupFiledrereltions(ByVal tbl As LookupTable, ByVal filed As String)
         Dim ctrl As System.Windows.Forms.Control
         For Index As Integer = 0 To Table1.RowsCount - 1
@@ -690,6 +710,75 @@ Partial Public Class Main_Form
         End If
     End Sub
 
+
+    Public Sub CmbLookuptableBindWithCellCmb(ByVal selvalue As LookupTable, ByVal Filed As String, ByVal filterorder As Integer)
+        Cmb_LookuptbleCmb.DataSource = Lookuptablebinds
+        Cmb_LookuptbleCmb.SelectedItem = selvalue
+        If Filed IsNot Nothing AndAlso Filed.Length > 0 Then
+            LstbLookupFieldcmb.SelectedItem = selvalue.Table.Columns(Filed)
+        End If
+        ChBLookupCmb.Checked = filterorder > 0
+        CmbFilterOrder.SelectedIndex = filterorder - 1
+    End Sub
+
+    Private Sub RdBtnBindLookuptable_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdBtnBindLookuptable.CheckedChanged
+        If RdBtnBindLookuptable.Checked And Lookuptablebinds.Count < 1 Then
+            MsgBox("No Any lookup table.In first you must add lookup table!", MsgBoxStyle.Exclamation)
+            RdBtnManual.Checked = True
+        End If
+        PnlComboBinding.Visible = RdBtnBindLookuptable.Checked
+        If current_bbcontrol IsNot Nothing Then current_bbcontrol.bbIsLookupTableBinded = RdBtnBindLookuptable.Checked
+        If RdBtnBindLookuptable.Checked Then
+            Cmb_LookuptbleCmb.DataSource = Lookuptablebinds
+        Else
+            Cmb_LookuptbleCmb.DataSource = Nothing
+            LstbLookupFieldcmb.DataSource = Nothing
+        End If
+    End Sub
+
+    Private Sub Cmb_LookuptbleCmb_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_LookuptbleCmb.SelectedValueChanged
+        If TypeOf Cmb_LookuptbleCmb.SelectedValue Is LookupTable Then
+            If CType(Cmb_LookuptbleCmb.SelectedValue, LookupTable).Table.Columns.Count = 0 Then
+                LstbLookupFieldcmb.DataSource = Nothing
+            Else
+                LstbLookupFieldcmb.DataSource = New BindingSource(CType(Cmb_LookuptbleCmb.SelectedValue, LookupTable).Table.Columns, "")
+                LstbLookupFieldcmb.DisplayMember = "ColumnName"
+            End If
+            If current_bbcontrol IsNot Nothing AndAlso current_bbcontrol.bbIsLookupTableBinded Then
+                current_bbcontrol.bbLookupTable = CType(Cmb_LookuptbleCmb.SelectedValue, LookupTable)
+                LstbLookupFieldcmb_SelectedIndexChanged(sender, e)
+            End If
+        End If
+    End Sub
+
+    Private Sub LstbLookupFieldcmb_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LstbLookupFieldcmb.SelectedIndexChanged
+        If LstbLookupFieldcmb.SelectedValue IsNot Nothing AndAlso current_bbcontrol IsNot Nothing AndAlso current_bbcontrol.bbIsLookupTableBinded Then
+            current_bbcontrol.bbLookupTableFiled = CType(LstbLookupFieldcmb.SelectedValue, DataColumn).ColumnName
+        End If
+    End Sub
+
+    Private Sub ChBLookupCmb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChBLookupCmb.CheckedChanged
+        If current_bbcontrol IsNot Nothing AndAlso current_bbcontrol.bbIsLookupTableBinded Then
+            current_bbcontrol.bbIsFilterSelected = ChBLookupCmb.Checked
+            CmbFilterOrder.SelectedIndex = current_bbcontrol.bbLookupTableFilter - 1
+        End If
+        CmbFilterOrder.Enabled = ChBLookupCmb.Checked
+    End Sub
+
+    Private Sub CmbFilterOrder_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbFilterOrder.SelectedIndexChanged
+        If CmbFilterOrder.SelectedIndex > -1 AndAlso current_bbcontrol IsNot Nothing AndAlso current_bbcontrol.bbIsLookupTableBinded Then
+            ' A refused order leaves the old one, which the combo then shows again.
+            current_bbcontrol.bbLookupTableFilter = CmbFilterOrder.SelectedIndex + 1
+            CmbFilterOrder.SelectedIndex = current_bbcontrol.bbLookupTableFilter - 1
+        End If
+    End Sub
+
+    Private Sub BntShowlookupsection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BntShowlookupsection.Click, Btn_lookuptablecmb.Click
+        If current_bbcontrol IsNot Nothing AndAlso current_bbcontrol.bbLookupTable IsNot Nothing Then
+            Lookuptablebinds.Position = Lookuptablebinds.IndexOf(current_bbcontrol.bbLookupTable)
+        End If
+        TabControl1.SelectTab(TabPageLookupTables)
+    End Sub
 
     Private Sub RdBtnManual_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdBtnManual.CheckedChanged
         ' The manual-binding panel is shown exactly while this option is checked.

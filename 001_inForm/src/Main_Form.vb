@@ -68,12 +68,12 @@ Partial Public Class Main_Form
     Private i As Integer
 
     Public ActiveProfile As Profile
-    Private ProfileList As List(Of Profile)
+    Private ProfileList As New List(Of Profile)
     ''' <summary>
     ''' Reading a missing key through the indexer throws KeyNotFoundException, so use TryGetValue or
     ''' ContainsKey where a key may be absent. Keys are compared case-sensitively by default.
     ''' </summary>
-    Private ht As Dictionary(Of String, Profile)
+    Private ht As New Dictionary(Of String, Profile)
     ''' <summary>
     ''' This is typed Object, so it starts as Nothing rather than 0, and a stored index of 0 stays
     ''' distinguishable from nothing recorded yet.
@@ -81,14 +81,14 @@ Partial Public Class Main_Form
     Private DeviceChoise_OldSelectedIndex As Object
 
 
+    'Name of the main screen, the first entry of cb_Screens
+    Public Const TreeMainFormText As String = "MAIN"
+
     'Name Indexer
-    Private cNameIndexes As NameIndexer
-    ''' <summary>
-    ''' This is a Public list with no initializer, so it is Nothing until assigned.
-    ''' </summary>
-    Public names As List(Of String)
+    Private cNameIndexes As New NameIndexer
+    Public names As New List(Of String)
 
     'Lookup Tables
-    Public lookuptablecoll As LookupTableCollection
+    Public lookuptablecoll As New LookupTableCollection
 
 End Class

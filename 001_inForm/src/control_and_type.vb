@@ -38,7 +38,7 @@ Public Class control_and_type
 
     Public Property ReferenceName As String
         Get
-            Return IIf(Me.subformname <> Main_Form.TreeMainFormText, "", "") & Me.controlname
+            Return IIf(Me.subformname <> Main_Form.TreeMainFormText, Me.subformname & ".", "") & Me.controlname
         End Get
         Set(value As String)
             Me.controlname = value
@@ -47,7 +47,7 @@ Public Class control_and_type
 
 
     Public Overrides Function ToString() As String
-        Dim controlnametostring As String = IIf(Me.subformname <> Main_Form.TreeMainFormText, "", "") & Me.controlname
+        Dim controlnametostring As String = IIf(Me.subformname <> Main_Form.TreeMainFormText, Me.subformname & ".", "") & Me.controlname
         If Me.controltype Is Nothing Then
             Return controlnametostring
         Else
