@@ -73,9 +73,10 @@ Partial Public Class Main_Form
     End Function
     ''' <summary>
     ''' Forces en-US culture on the UI thread so numbers and dates format and parse the same on
-    ''' every machine, whatever the Windows locale.
+    ''' every machine, whatever the Windows locale. It runs once the form is shown, after
+    ''' Form1_Load has set up the profiles and combos that opening a file needs.
     ''' </summary>
-    Private Sub SplashScreen1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SplashScreen1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Dim ic As New Globalization.CultureInfo("en-US")
         System.Threading.Thread.CurrentThread.CurrentCulture = ic
         System.Threading.Thread.CurrentThread.CurrentUICulture = CType(ic.Clone(), Globalization.CultureInfo)

@@ -88,6 +88,7 @@ Partial Public Class Main_Form
       Tables.Clear()
       Tables.Add(TreeMainFormText, Table1)
       cNameIndexes.Clear()
+      names.Clear()
       ' The profile is applied after Table1.Clear, so the empty grid starts with the active
       ' profile's settings.
       ActiveProfile.AplyProfile(Table1)
@@ -570,11 +571,11 @@ Partial Public Class Main_Form
             Table1.SelectedCell.Control.Name = new_name 'and control name 
         End If
 
-        If combo_listcol1.Text = current_bbcontrol.bbname Then combo_listcol1.Text = new_name
-        If Combo_listcol2.Text = current_bbcontrol.bbname Then Combo_listcol2.Text = new_name
-        If combo_listcol3.Text = current_bbcontrol.bbname Then combo_listcol3.Text = new_name
-        If combo_listcol4.Text = current_bbcontrol.bbname Then combo_listcol4.Text = new_name
-        If combo_listcol5.Text = current_bbcontrol.bbname Then combo_listcol5.Text = new_name
+        If combo_listcol1.Text = old_name Then combo_listcol1.Text = new_name
+        If Combo_listcol2.Text = old_name Then Combo_listcol2.Text = new_name
+        If combo_listcol3.Text = old_name Then combo_listcol3.Text = new_name
+        If combo_listcol4.Text = old_name Then combo_listcol4.Text = new_name
+        If combo_listcol5.Text = old_name Then combo_listcol5.Text = new_name
         ErrorProvider1.SetError(txt_control_name, "")
 
         Return True

@@ -208,18 +208,6 @@ Partial Public Class Main_Form
     End Sub
 
     ''' <summary>
-    ''' The handler returns False, the Boolean default, for every cell.
-    ''' </summary>
-    Private Function DeleteControl(ByVal cell As TableCell) As Boolean Handles Table1.DelControl
-    End Function
-
-    ''' <summary>
-    ''' The handler returns False, the Boolean default, for every cell.
-    ''' </summary>
-    Private Function SetName(ByVal cell As TableCell) As Boolean Handles Table1.CanCellSelect
-    End Function
-
-    ''' <summary>
     ''' Shift is mirrored on both key down and key up, so releasing it clears the flag. This happens
     ''' only on the design tab.
     ''' </summary>
@@ -353,7 +341,8 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub Lookuptablebinds_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Lookuptablebinds.PositionChanged
-        If Lookuptablebinds.Current IsNot Nothing Then
+        ' On Mono a reset raises this at position -1 while the list has items, where Current throws.
+        If Lookuptablebinds.Position > -1 AndAlso Lookuptablebinds.Current IsNot Nothing Then
             ' The old columns, including the previous placeholder, are cleared before rebinding.
             ' Otherwise a second placeholder would sit among the data columns.
             DataGridViewLookupTable.Columns.Clear()

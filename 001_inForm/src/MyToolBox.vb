@@ -73,6 +73,8 @@ Public Class MyToolBox
             If Not (attr Is Nothing) Then
                 tbi.Bitmap = CType(attr.GetImage(t), Bitmap)
             End If
+            ' Mono gives no image for the framework's own controls.
+            If tbi.Bitmap Is Nothing Then tbi.Bitmap = New Bitmap(16, 16)
 
             listWindowsForms.Items.Add(tbi)
         Next
@@ -197,6 +199,8 @@ Public Class MyToolBox
 
     Private Sub list_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles listWindowsForms.MouseMove
         Dim list As ListBox = TryCast(sender, ListBox)
+        ' On Mono the list still sees the mouse while a drag is out of it, over no row.
+        If list.IndexFromPoint(e.Location) = ListBox.NoMatches Then Exit Sub
         ' Selection follows the mouse, so MouseDown drags whatever row is under the pointer.
         list.SelectedIndex = list.IndexFromPoint(e.Location)
 

@@ -631,7 +631,9 @@ namespace SplitterTable
 				}
 				if (toolbar_item != null && selecte_cell != null)
 				{
-					Control cnt = (Control)toolbar_item.CreateComponents()[0];
+					// Created from the item's type directly: without a designer host, CreateComponents
+					// throws on Mono.
+					Control cnt = (Control)Activator.CreateInstance(Type.GetType(toolbar_item.TypeName + ", " + toolbar_item.AssemblyName.FullName));
 					if (!SetControl(cnt, selecte_cell)) return;
 					if (CellDraged != null)
 					{
