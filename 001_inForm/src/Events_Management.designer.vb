@@ -109,7 +109,6 @@ Partial Class Events_Management
         Me.LinkLabel1.TabIndex = 41
         Me.LinkLabel1.TabStop = True
         Me.LinkLabel1.Text = "d. Conditions (Optional)"
-        Me.LinkLabel1.Visible = False
         '
         'Label_value
         '

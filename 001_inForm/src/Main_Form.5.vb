@@ -365,8 +365,14 @@ Partial Public Class Main_Form
       ' Shell starts the loader without waiting for it to finish, so this returns at once.
       Shell(Application.StartupPath & "\javaloader.exe -usb load RIMDB.cod", AppWinStyle.NormalFocus, False)
    End Sub
-   Private Sub ContentsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-      System.Diagnostics.Process.Start(Application.StartupPath & "\Documents\inForm_User's_Guide_V1.0.10.pdf")
+   Private Sub ContentsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsersGuideToolStripMenuItem.Click
+      Dim guide As String = (Application.StartupPath & "\Documents\inForm_User's_Guide_V1.0.10.pdf").Replace("\"c, IO.Path.DirectorySeparatorChar)
+      ' Mono opens no document through the shell, so there the desktop's opener is asked for it.
+      If Environment.OSVersion.Platform = PlatformID.Unix Then
+         System.Diagnostics.Process.Start("xdg-open", """" & guide & """")
+      Else
+         System.Diagnostics.Process.Start(guide)
+      End If
    End Sub
    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
 

@@ -30,6 +30,7 @@ Public Class conditions
 
     Private Sub DeleteSelectedConditionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteSelectedConditionToolStripMenuItem.Click
         If ListBoxConditions.SelectedItem IsNot Nothing Then
+            My.Forms.Events_Management.ListBoxEvents.SelectedItem.actiontypescondition.Remove(My.Forms.Events_Management.ComboBoxSelectAction.Text.ToLower().Replace(" ", ""))
             ListBoxConditions.Items.Remove(ListBoxConditions.Items(ListBoxConditions.SelectedIndex))
         End If
     End Sub

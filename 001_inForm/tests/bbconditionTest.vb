@@ -33,4 +33,19 @@ Imports NUnit.Framework
         Assert.AreEqual(bbcondition1.value, "123")
     End Sub
 
+    <Test()> Public Sub DeletingAConditionTakesItOutOfTheEvent()
+        DesignerTest.Open("small.mff")
+        Dim ev As New bbevent()
+        ev.name = "Check"
+        ev.actiontypescondition("hide") = bbcondition.Parse("Client=""x""")
+        Dialogs.Events_Management.Ensure(ev)
+        Dialogs.Events_Management.ComboBoxSelectAction.SelectedItem = "Hide"
+        Dialogs.conditions.draw_conditions()
+        Dialogs.conditions.ListBoxConditions.SelectedIndex = 0
+        Dialogs.conditions.DeleteSelectedConditionToolStripMenuItem.PerformClick()
+        Assert.IsFalse(ev.actiontypescondition.ContainsKey("hide"))
+        Dialogs.conditions.draw_conditions()
+        Assert.AreEqual(0, Dialogs.conditions.ListBoxConditions.Items.Count)
+    End Sub
+
 End Class

@@ -49,4 +49,47 @@ Imports NUnit.Framework
 		Assert.IsTrue(bbevent.IsPredefinedXml("formloadevent"))
 	End Sub
 #End Region
+
+	<Test()>
+	Public Sub AnEventWithAConditionedActionIsKeptAcrossSaveAndReopen()
+		Dim f As Main_Form = DesignerTest.Open("small.mff")
+		Dim ev As New bbevent()
+		ev.name = "Check"
+		Dim hide As New bbaction()
+		hide.type = "Hide"
+		hide.targetcontrol = New control_and_type("Text Box", "Client", Nothing)
+		ev.actions.Add(hide)
+		ev.actiontypescondition("hide") = bbcondition.Parse("Client=""x""")
+		Dialogs.Events_Management.Ensure(ev)
+		Dim fn As String = IO.Path.GetTempFileName()
+		f.savetofile(fn)
+		f.LoadFile(True, fn)
+		Dim kept As bbevent = Dialogs.FindEvent("Check")
+		Assert.AreEqual("Hide: Client", kept.actions(1).ToString())
+		Assert.AreEqual("Client=""x""", kept.actiontypescondition("hide").ToString())
+	End Sub
 End Class
+
+''' <summary>
+''' The dialogs' default instances, as the program shows them.
+''' </summary>
+Friend Module Dialogs
+	Friend Function Events_Management() As Events_Management
+		Return Global.inForm.My.MyProject.Forms.Events_Management
+	End Function
+
+	Friend Function conditions() As conditions
+		Return Global.inForm.My.MyProject.Forms.conditions
+	End Function
+
+	Friend Function form_optiongroups() As form_optiongroups
+		Return Global.inForm.My.MyProject.Forms.form_optiongroups
+	End Function
+
+	Friend Function FindEvent(ByVal name As String) As bbevent
+		For Each one As bbevent In Events_Management().ListBoxEvents.Items
+			If one.name = name Then Return one
+		Next
+		Return Nothing
+	End Function
+End Module
