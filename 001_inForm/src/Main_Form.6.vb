@@ -702,6 +702,7 @@ Partial Public Class Main_Form
 
     Public Sub CmbLookuptableBindWithCellCmb(ByVal selvalue As LookupTable, ByVal Filed As String, ByVal filterorder As Integer)
         Cmb_LookuptbleCmb.DataSource = Lookuptablebinds
+        Cmb_LookuptbleCmb.DisplayMember = "Name"
         Cmb_LookuptbleCmb.SelectedItem = selvalue
         If Filed IsNot Nothing AndAlso Filed.Length > 0 Then
             LstbLookupFieldcmb.SelectedItem = selvalue.Table.Columns(Filed)
@@ -719,6 +720,7 @@ Partial Public Class Main_Form
         If current_bbcontrol IsNot Nothing Then current_bbcontrol.bbIsLookupTableBinded = RdBtnBindLookuptable.Checked
         If RdBtnBindLookuptable.Checked Then
             Cmb_LookuptbleCmb.DataSource = Lookuptablebinds
+            Cmb_LookuptbleCmb.DisplayMember = "Name"
         Else
             Cmb_LookuptbleCmb.DataSource = Nothing
             LstbLookupFieldcmb.DataSource = Nothing

@@ -1,0 +1,56 @@
+Imports NUnit.Framework
+Imports System.Drawing.Design
+Imports System.Xml
+
+''' <summary>
+''' Lookup tables and the controls bound to them, kept across a save and a reopen of the form.
+''' </summary>
+<TestFixture()> Public Class LookupTablesTest
+
+    <Test()> Public Sub ATableIsSortedAndKeptWithItsRows()
+        Dim f As Main_Form = DesignerTest.Open("small.mff")
+        Assert.IsTrue(f.lookuptablecoll.addOnlyUnical(New LookupTable("Stock")))
+        Assert.IsFalse(f.lookuptablecoll.addOnlyUnical(New LookupTable("Stock")))
+        Dim t As LookupTable = f.lookuptablecoll.GetLookuptableByName("Stock")
+        t.AddNewColumn("Item")
+        t.AddNewColumn("Count")
+        t.Table.Rows.Add("nut", "9")
+        t.Table.Rows.Add("bolt", "10")
+        t.Table.Rows.Add("washer", "2")
+        t.SmartSort(1, True)
+        Dim fn As String = IO.Path.GetTempFileName()
+        f.savetofile(fn)
+        f.LoadFile(True, fn)
+        Dim kept As LookupTable = f.lookuptablecoll.GetLookuptableByName("Stock")
+        Assert.AreEqual(3, kept.Table.Rows.Count)
+        Assert.AreEqual("bolt", kept.Table.Rows(0)("Item"))
+        Assert.AreEqual("2", kept.Table.Rows(2)("Count"))
+    End Sub
+
+    <Test()> Public Sub ASelectBoxIsBoundWithTheFirstFreeFilterOrder()
+        Dim f As Main_Form = DesignerTest.Open("full.mff")
+        Dim cities As LookupTable = f.lookuptablecoll.GetLookuptableByName("Cities")
+        Assert.AreEqual("City", f.samefiltercontolname(cities, 2))
+        Assert.IsNull(f.samefiltercontolname(cities, 1))
+        Assert.IsNull(f.samefiltercontolname(cities, 0))
+
+        DesignerTest.Drop(f, New ToolboxItem(GetType(ComboBox)), f.Table1.GetCell(8, 0), DragDropEffects.All)
+        f.RdBtnBindLookuptable.Checked = True
+        f.LstbLookupFieldcmb.SelectedIndex = 1
+        f.ChBLookupCmb.Checked = True
+        Dim doc As XmlDocument = DesignerTest.Save(f)
+        Dim bind As XmlNode = doc.SelectSingleNode("//combobox[name='SelectBox1']/databind")
+        Assert.AreEqual("Cities", bind("datasource").InnerText)
+        Assert.AreEqual("Code", bind("datacolumn").InnerText)
+        Assert.AreEqual("1", bind("filterorder").InnerText)
+        Assert.AreEqual("2", doc.SelectSingleNode("//combobox[name='City']/databind/filterorder").InnerText)
+        Assert.AreEqual("Name", doc.SelectSingleNode("//textbox[name='Customer']/databind/datacolumn").InnerText)
+
+        ' Selecting the bound box again shows its binding.
+        f.Table1.SelectedCell = DesignerTest.Cell(f, "City")
+        Assert.IsTrue(f.RdBtnBindLookuptable.Checked)
+        Assert.AreSame(cities, f.Cmb_LookuptbleCmb.SelectedItem)
+        Assert.AreEqual(1, f.CmbFilterOrder.SelectedIndex)
+    End Sub
+
+End Class
