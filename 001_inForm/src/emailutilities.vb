@@ -93,8 +93,9 @@ Module EmailUtilities
             Dim subject As String
             Dim dFileName As String = ""
             Dim recepient As String
-            Dim pin As String = ""
             For Each recepient In Main_Form.lb_recepients.Items
+                ' Each recipient starts with no PIN, so it is given its own.
+                Dim pin As String = ""
                 Try
                     GetPin_Email(recepient, dFileName, pin)
                     ' With no file given, a fresh form definition is written for each recipient.
