@@ -819,7 +819,8 @@ there_is_a_weird_radiobutton_in_the_form:
 
         'loading lby for databind  components
         FileUtilitiesEx.loadlookuptabledata(File)
-        Main_Form.TabControl1.TabPages.Item(1).Show()
+        ' Selected rather than only shown: Mono leaves a page shown that way on top of every tab.
+        Main_Form.TabControl1.SelectTab(1)
 
         Main_Form.initialize_main_form()
 

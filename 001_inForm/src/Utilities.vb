@@ -166,7 +166,7 @@ Module Utilities
             procStart.CreateNoWindow = True
             procStart.UseShellExecute = False
             procStart.FileName = Application.StartupPath & "\USBClient.exe"
-            procStart.Arguments = "sendLookup" & " " & "x-rimdevice_Cities.csv" & " " & usbpwd
+            procStart.Arguments = "sendLookup" & " " & """" & filename & """" & " " & usbpwd
 
             ' Start the process which sidechannels with the desktop manager
             objProcess2 = Process.Start(procStart)
@@ -221,7 +221,8 @@ Module Utilities
 
         Dim x As String = FileUtilities.generateformxml("")
 
-        Dim filePath As String = Application.StartupPath & "\" & xmlfilename
+        ' The trailing space only separates the name from the password on the command line.
+        Dim filePath As String = Application.StartupPath & "\" & Trim(xmlfilename)
         Dim sw2 As New StreamWriter(filePath)
         sw2.WriteLine(x)
         sw2.Close()
