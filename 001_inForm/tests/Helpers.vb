@@ -40,16 +40,15 @@ Friend Class MessageBoxes
 End Class
 
 ''' <summary>
-''' An SMTP server on 127.0.0.1 that keeps each message it is sent, with its recipients. It stands
-''' in for netDumbster, which cannot take a message with an attachment from Mono's SmtpClient.
+''' A server on 127.0.0.1, at a port of its own choosing, that gives each connection a session on a
+''' thread of its own, so that one left open does not hold up the next.
 ''' </summary>
-Friend Class SmtpResponder
+Friend MustInherit Class LoopbackServer
     Implements IDisposable
 
     Private ReadOnly listener As New TcpListener(IPAddress.Loopback, 0)
-    Public ReadOnly Received As New List(Of KeyValuePair(Of String, String))
 
-    Public Sub New()
+    Protected Sub New()
         listener.Start()
         Dim t As New Thread(AddressOf Serve)
         t.IsBackground = True
@@ -62,71 +61,6 @@ Friend Class SmtpResponder
         End Get
     End Property
 
-    Private Sub Serve()
-        Try
-            Do
-                Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
-                    Dim reader As New StreamReader(stream)
-                    Dim writer As New StreamWriter(stream) With {.NewLine = vbCrLf, .AutoFlush = True}
-                    Dim recipient As String = ""
-                    writer.WriteLine("220 ready")
-                    Do
-                        Dim line As String = reader.ReadLine()
-                        If line Is Nothing OrElse line.ToUpperInvariant() = "QUIT" Then Exit Do
-                        If line.ToUpperInvariant().StartsWith("RCPT TO:") Then recipient = line.Substring(8).Trim("<"c, ">"c, " "c)
-                        If line.ToUpperInvariant() = "DATA" Then
-                            writer.WriteLine("354 go on")
-                            Dim data As New Text.StringBuilder
-                            line = reader.ReadLine()
-                            Do Until line = "."
-                                data.Append(line).Append(vbCrLf)
-                                line = reader.ReadLine()
-                            Loop
-                            SyncLock Received
-                                Received.Add(New KeyValuePair(Of String, String)(recipient, data.ToString()))
-                            End SyncLock
-                        End If
-                        writer.WriteLine("250 ok")
-                    Loop
-                    writer.WriteLine("221 bye")
-                End Using
-            Loop
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        listener.Stop()
-    End Sub
-End Class
-
-''' <summary>
-''' A POP3 server on 127.0.0.1 for the receive job: it serves the messages given to it, one
-''' session at a time, and removes the ones deleted when the session quits.
-''' </summary>
-Friend Class Pop3Responder
-    Implements IDisposable
-
-    Private ReadOnly listener As New TcpListener(IPAddress.Loopback, 0)
-    Public ReadOnly Messages As New List(Of String)
-
-    Public Sub New(ByVal ParamArray messages As String())
-        Me.Messages.AddRange(messages)
-        listener.Start()
-        Dim t As New Thread(AddressOf Serve)
-        t.IsBackground = True
-        t.Start()
-    End Sub
-
-    Public ReadOnly Property Port() As Integer
-        Get
-            Return CType(listener.LocalEndpoint, IPEndPoint).Port
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' Each session has a thread of its own, so one left open does not hold up the next.
-    ''' </summary>
     Private Sub Serve()
         Try
             Do
@@ -144,7 +78,61 @@ Friend Class Pop3Responder
         End Using
     End Sub
 
-    Private Sub Session(ByVal reader As StreamReader, ByVal writer As StreamWriter)
+    Protected MustOverride Sub Session(ByVal reader As StreamReader, ByVal writer As StreamWriter)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        listener.Stop()
+    End Sub
+End Class
+
+''' <summary>
+''' An SMTP server that keeps each message it is sent, with its recipient. It stands in for
+''' netDumbster, which cannot take a message with an attachment from Mono's SmtpClient.
+''' </summary>
+Friend Class SmtpResponder
+    Inherits LoopbackServer
+
+    Public ReadOnly Received As New List(Of KeyValuePair(Of String, String))
+
+    Protected Overrides Sub Session(ByVal reader As StreamReader, ByVal writer As StreamWriter)
+        Dim recipient As String = ""
+        writer.WriteLine("220 ready")
+        Do
+            Dim line As String = reader.ReadLine()
+            If line Is Nothing OrElse line.ToUpperInvariant() = "QUIT" Then Exit Do
+            If line.ToUpperInvariant().StartsWith("RCPT TO:") Then recipient = line.Substring(8).Trim("<"c, ">"c, " "c)
+            If line.ToUpperInvariant() = "DATA" Then
+                writer.WriteLine("354 go on")
+                Dim data As New Text.StringBuilder
+                line = reader.ReadLine()
+                Do Until line = "."
+                    data.Append(line).Append(vbCrLf)
+                    line = reader.ReadLine()
+                Loop
+                SyncLock Received
+                    Received.Add(New KeyValuePair(Of String, String)(recipient, data.ToString()))
+                End SyncLock
+            End If
+            writer.WriteLine("250 ok")
+        Loop
+        writer.WriteLine("221 bye")
+    End Sub
+End Class
+
+''' <summary>
+''' A POP3 server for the receive job: it serves the messages given to it and removes the ones
+''' deleted when a session quits.
+''' </summary>
+Friend Class Pop3Responder
+    Inherits LoopbackServer
+
+    Public ReadOnly Messages As New List(Of String)
+
+    Public Sub New(ByVal ParamArray messages As String())
+        Me.Messages.AddRange(messages)
+    End Sub
+
+    Protected Overrides Sub Session(ByVal reader As StreamReader, ByVal writer As StreamWriter)
         Dim deleted As New List(Of Integer)
         writer.WriteLine("+OK ready")
         Do
@@ -202,8 +190,4 @@ Friend Class Pop3Responder
             "Content-Transfer-Encoding: base64" & vbCrLf & vbCrLf &
             Convert.ToBase64String(Text.Encoding.ASCII.GetBytes(content)) & vbCrLf & "--b--" & vbCrLf
     End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        listener.Stop()
-    End Sub
 End Class
