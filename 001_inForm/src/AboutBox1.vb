@@ -28,6 +28,11 @@ Public NotInheritable Class AboutBox1
         Me.Close()
     End Sub
 
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        ' Opens the guide as Help > User's Guide does.
+        Main_Form.UsersGuideToolStripMenuItem.PerformClick()
+    End Sub
+
     Private Sub TableLayoutPanel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles TableLayoutPanel.Paint
 
     End Sub
