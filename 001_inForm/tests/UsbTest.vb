@@ -21,6 +21,10 @@ Imports System.IO
     <TearDown()> Public Sub Unplug()
         File.Delete(client)
         File.Delete(client & ".config")
+        ' The jobs leave their files in the program's folder.
+        For Each left As String In Directory.GetFiles(Application.StartupPath, "usbloader*.xml").Concat(Directory.GetFiles(Application.StartupPath, "*.csv"))
+            File.Delete(left)
+        Next
         Directory.Delete(device, True)
     End Sub
 
