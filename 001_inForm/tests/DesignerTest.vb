@@ -138,6 +138,47 @@ Imports System.Reflection
         Assert.AreSame(moveTo, Cell(f, "Client"))
     End Sub
 
+    <Test()> Public Sub NewStartsAnEmptyDesign()
+        Dim f As Main_Form = Open("full.mff")
+        f.loadedfirsttime = False
+        Using boxes As New MessageBoxes("No")
+            f.ToolStripMenuItem2.PerformClick()
+            Assert.AreEqual("Do you wish to save the current application?", boxes.Texts(0))
+        End Using
+        Assert.AreEqual({"MAIN"}, f.cb_Screens.Items.Cast(Of String)().ToArray())
+        Assert.AreEqual(0, f.Table1.ControlTags.Count)
+        Assert.AreEqual(0, f.names.Count)
+        Assert.AreEqual(0, f.lookuptablecoll.Count)
+        Assert.IsNull(Dialogs.FindEvent("CheckQty"))
+    End Sub
+
+    <Test()> Public Sub EditedPropertiesAreKept()
+        Dim f As Main_Form = Open("small.mff")
+        f.Table1.SelectedCell = Cell(f, "Client")
+        f.chk_uselast.Checked = True
+        f.txt_length.Value = 30
+        f.txt_value.Text = "Smith"
+        Dim doc As XmlDocument = Save(f)
+        Assert.AreEqual("True", doc.SelectSingleNode("//textbox/last").InnerText)
+        Assert.AreEqual("30", doc.SelectSingleNode("//textbox/length").InnerText)
+        Assert.AreEqual("Smith", doc.SelectSingleNode("//textbox/default").InnerText)
+    End Sub
+
+    <Test()> Public Sub InsertedAndDeletedRowsAreKept()
+        Dim f As Main_Form = Open("small.mff")
+        Dim rows As Integer = f.Table1.RowsCount
+        f.Table1.SelectedCell = Cell(f, "Client")
+        f.AddRowBeforeSelectedToolStripMenuItem.PerformClick()
+        Assert.AreEqual(rows + 1, Save(f).SelectNodes("/application/form/row").Count)
+        Assert.AreEqual("Client", Save(f).SelectSingleNode("/application/form/row[2]/column/textbox/name").InnerText)
+        Using boxes As New MessageBoxes("Yes")
+            f.Table1.SelectedCell = f.Table1.GetCell(0, 0)
+            f.DeleteSelectedRowToolStripMenuItem.PerformClick()
+        End Using
+        Assert.AreEqual(rows, Save(f).SelectNodes("/application/form/row").Count)
+        Assert.AreEqual("Client", Save(f).SelectSingleNode("/application/form/row[1]/column/textbox/name").InnerText)
+    End Sub
+
     <Test()> Public Sub RenameFollowsIntoTheListingColumn()
         Dim f As Main_Form = Open("small.mff")
         f.Table1.SelectedCell = Cell(f, "Client")
