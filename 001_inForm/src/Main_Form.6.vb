@@ -653,13 +653,7 @@ Partial Public Class Main_Form
         ' The TypeOf test also rejects Nothing, which SelectedValue gives while the combo has no
         ' data source.
         If TypeOf CmbLookuptable.SelectedValue Is LookupTable Then
-            ' A table without columns gets no field list at all, rather than an empty one.
-            If CType(CmbLookuptable.SelectedValue, LookupTable).Table.Columns.Count = 0 Then
-                LstbLookupFiled.DataSource = Nothing
-            Else
-                LstbLookupFiled.DataSource = New BindingSource(CType(CmbLookuptable.SelectedValue, LookupTable).Table.Columns, "")
-                LstbLookupFiled.DisplayMember = "ColumnName"
-            End If
+            ShowLookupFields(CmbLookuptable, LstbLookupFiled)
             ' The field is taken from the first selection of the newly bound list, before the
             ' table reference is stored.
             If LstbLookupFiled.SelectedValue IsNot Nothing AndAlso current_bbcontrol IsNot Nothing Then
@@ -678,18 +672,26 @@ Partial Public Class Main_Form
         End If
     End Sub
 
+    ''' <summary>
+    ''' Lists the columns of the lookup table chosen in tables. A table without columns gets no field
+    ''' list at all, rather than an empty one.
+    ''' </summary>
+    Private Sub ShowLookupFields(ByVal tables As ComboBox, ByVal fields As ListBox)
+        If CType(tables.SelectedValue, LookupTable).Table.Columns.Count = 0 Then
+            fields.DataSource = Nothing
+        Else
+            fields.DataSource = New BindingSource(CType(tables.SelectedValue, LookupTable).Table.Columns, "")
+            fields.DisplayMember = "ColumnName"
+        End If
+    End Sub
+
     Public Sub CmbLookuptableBindWithCell(ByVal selvalue As LookupTable, ByVal Filed As String)
         CmbLookuptable.DataSource = Lookuptablebinds
         CmbLookuptable.DisplayMember = "Name"
         ' If selvalue is not in the list, the selection is left as it was.
         CmbLookuptable.SelectedItem = selvalue
         If TypeOf CmbLookuptable.SelectedValue Is LookupTable Then
-            If CType(CmbLookuptable.SelectedValue, LookupTable).Table.Columns.Count = 0 Then
-                LstbLookupFiled.DataSource = Nothing
-            Else
-                LstbLookupFiled.DataSource = New BindingSource(CType(CmbLookuptable.SelectedValue, LookupTable).Table.Columns, "")
-                LstbLookupFiled.DisplayMember = "ColumnName"
-            End If
+            ShowLookupFields(CmbLookuptable, LstbLookupFiled)
         End If
         ' An empty or Nothing field name leaves the field list unselected. When a name is given,
         ' selvalue must not be Nothing. An unknown column name gives Nothing, which selects no
@@ -729,12 +731,7 @@ Partial Public Class Main_Form
 
     Private Sub Cmb_LookuptbleCmb_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_LookuptbleCmb.SelectedValueChanged
         If TypeOf Cmb_LookuptbleCmb.SelectedValue Is LookupTable Then
-            If CType(Cmb_LookuptbleCmb.SelectedValue, LookupTable).Table.Columns.Count = 0 Then
-                LstbLookupFieldcmb.DataSource = Nothing
-            Else
-                LstbLookupFieldcmb.DataSource = New BindingSource(CType(Cmb_LookuptbleCmb.SelectedValue, LookupTable).Table.Columns, "")
-                LstbLookupFieldcmb.DisplayMember = "ColumnName"
-            End If
+            ShowLookupFields(Cmb_LookuptbleCmb, LstbLookupFieldcmb)
             If current_bbcontrol IsNot Nothing AndAlso current_bbcontrol.bbIsLookupTableBinded Then
                 current_bbcontrol.bbLookupTable = CType(Cmb_LookuptbleCmb.SelectedValue, LookupTable)
                 LstbLookupFieldcmb_SelectedIndexChanged(sender, e)

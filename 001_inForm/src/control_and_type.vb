@@ -47,7 +47,7 @@ Public Class control_and_type
 
 
     Public Overrides Function ToString() As String
-        Dim controlnametostring As String = IIf(Me.subformname <> Main_Form.TreeMainFormText, Me.subformname & ".", "") & Me.controlname
+        Dim controlnametostring As String = Me.ReferenceName
         If Me.controltype Is Nothing Then
             Return controlnametostring
         Else

@@ -34,6 +34,14 @@ Imports System.Reflection
         Return doc
     End Function
 
+    Friend Shared Function Reopen(ByVal f As Main_Form) As Main_Form
+        Dim fn As String = Path.GetTempFileName()
+        f.savetofile(fn)
+        f.LoadFile(True, fn)
+        File.Delete(fn)
+        Return f
+    End Function
+
     Friend Shared Function Cell(ByVal f As Main_Form, ByVal name As String) As SplitterTable.TableCell
         For i As Integer = 0 To f.Table1.RowsCount - 1
             For j As Integer = 0 To f.Table1.ColsCount - 1

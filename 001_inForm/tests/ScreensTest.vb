@@ -6,25 +6,18 @@ Imports System.Drawing.Design
 ''' </summary>
 <TestFixture()> Public Class ScreensTest
 
-    Private Shared Function Reopen(ByVal f As Main_Form) As Main_Form
-        Dim fn As String = IO.Path.GetTempFileName()
-        f.savetofile(fn)
-        f.LoadFile(True, fn)
-        Return f
-    End Function
-
     <Test()> Public Sub AScreenIsKeptWithItsControls()
         Dim f As Main_Form = DesignerTest.Open("small.mff")
         bbsubform.AddSubForm("Page3", True)
         DesignerTest.Drop(f, New ToolboxItem(GetType(CheckBox)), f.Table1.GetCell(1, 1), DragDropEffects.All)
-        Reopen(f)
+        DesignerTest.Reopen(f)
         Assert.IsTrue(f.cb_Screens.Items.Contains("Page3"))
         f.cb_Screens.SelectedItem = "Page3"
         Assert.AreEqual("Check Box", CType(DesignerTest.Cell(f, "CheckBox1").Tag, panel_combobox).bbtype)
         Assert.IsNotNull(Dialogs.FindEvent("Page3.Form_Load_Event"))
 
         bbsubform.DeleteSubForm("Page3")
-        Reopen(f)
+        DesignerTest.Reopen(f)
         Assert.IsFalse(f.cb_Screens.Items.Contains("Page3"))
         Assert.IsNull(Dialogs.FindEvent("Page3.Form_Load_Event"))
     End Sub
@@ -39,7 +32,7 @@ Imports System.Drawing.Design
         Dialogs.form_optiongroups.Button3.PerformClick()
         DesignerTest.Drop(f, New ToolboxItem(GetType(RadioButton)), f.Table1.GetCell(2, 1), DragDropEffects.All)
         f.combo_options.SelectedIndex = 1
-        Reopen(f)
+        DesignerTest.Reopen(f)
         Dim radio As panel_combobox = CType(DesignerTest.Cell(f, "RadioButton1").Tag, panel_combobox)
         Assert.AreEqual("Size", radio.bboptiongroup.text)
         Dim group As bbradio = CType(Dialogs.form_optiongroups.ListBox1.Items(0), bbradio)
