@@ -42,9 +42,9 @@ Partial Public Class Main_Form
     Private Function GetOptionValue(ByVal opt As String)
         For Each s As String In My.Application.CommandLineArgs
             If s.StartsWith(opt) Then
-                ' Returns the second colon-separated piece. For example, "/SaveFileName:out.mff"
-                ' gives "out.mff".
-                Return s.Split(":")(1)
+                ' Returns all that follows the first colon. For example,
+                ' "/SaveFileName:C:\forms\out.mff" gives "C:\forms\out.mff".
+                Return s.Substring(s.IndexOf(":") + 1)
             End If
         Next
         Return Nothing

@@ -25,7 +25,7 @@ Partial Public Class Main_Form
     Private Sub listcolumn3_render()
 
         ' Column 3 keeps a caption the user already typed and only fills in the field name when
-        ' the caption is empty. Columns 4 and 5 always overwrite it with the field name.
+        ' the caption is empty, as the other columns do.
         If combo_listcol3.Text <> "" Then
             txt_listcol3.Enabled = True
             If txt_listcol3.Text = "" Then
@@ -68,7 +68,9 @@ Partial Public Class Main_Form
 
         If combo_listcol4.Text <> "" Then
             txt_listcol4.Enabled = True
-            txt_listcol4.Text = combo_listcol4.Text
+            If txt_listcol4.Text = "" Then
+                txt_listcol4.Text = combo_listcol4.Text
+            End If
             If findcontroltypebyname(combo_listcol4.Text) = "Number Box" Then
                 chk_sum4.Enabled = True
                 chk_avg4.Enabled = True
@@ -104,7 +106,9 @@ Partial Public Class Main_Form
 
         If combo_listcol5.Text <> "" Then
             txt_listcol5.Enabled = True
-            txt_listcol5.Text = combo_listcol5.Text
+            If txt_listcol5.Text = "" Then
+                txt_listcol5.Text = combo_listcol5.Text
+            End If
             If findcontroltypebyname(combo_listcol5.Text) = "Number Box" Then
                 chk_sum5.Enabled = True
                 chk_avg5.Enabled = True

@@ -224,6 +224,7 @@ Partial Public Class Main_Form
          s = Replace(s, "=", "")
          s = Replace(s, "&", "")
          s = Replace(s, "#", "")
+         s = Replace(s, Chr(34), "")
          s = Replace(s, " ", "_")
       End If
       Return s

@@ -6,9 +6,9 @@ Imports System.Drawing.Printing
 
 Module Utilities
     Public Function vaidateb4save() As Boolean
-        ' Only the exact placeholder or empty text blocks the save; a name made of spaces
+        ' Only the name box's exact hint or empty text blocks the save; a name made of spaces
         ' passes.
-        If Main_Form.txt_formname2.Text = "<Enter_Form_Name_Here>" Or Main_Form.txt_formname2.Text = "" Then
+        If Main_Form.txt_formname2.Text = "Enter Application Name Here" Or Main_Form.txt_formname2.Text = "" Then
             MsgBox("You must first enter a form name to save the form!")
             Return False
         Else

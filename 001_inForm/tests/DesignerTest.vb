@@ -63,7 +63,8 @@ Imports System.Reflection
     End Sub
 
     <Test()> Public Sub CommandLineSaveOpensSavesAndExits()
-        Dim out As String = Path.GetTempFileName()
+        ' The output path holds a colon, as a drive letter does.
+        Dim out As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ":1.mff")
         Dim start As New ProcessStartInfo("mono", """" & GetType(Main_Form).Assembly.Location & """ """ & DataFile("small.mff") & """ /SaveClose /SaveFileName:" & out)
         start.UseShellExecute = False
         Dim p As Process = Process.Start(start)
@@ -75,6 +76,7 @@ Imports System.Reflection
         Assert.AreEqual("Client", doc.SelectSingleNode("//textbox/name").InnerText)
         Assert.AreEqual("True", doc.SelectSingleNode("//textbox/required").InnerText)
         Assert.AreEqual("Client", doc.SelectSingleNode("//listingcolumns/col1/var").InnerText)
+        File.Delete(out)
     End Sub
 
     <Test()> Public Sub NewNamesComeFromTheTypeAndSkipTakenNames()
@@ -105,6 +107,8 @@ Imports System.Reflection
         Assert.AreEqual("Rome", first.SelectSingleNode("//lookuptable[name='Cities']/data/lookuprow[2]/Name").InnerText)
         Assert.AreEqual("Cust", first.SelectSingleNode("//listingcolumns/col1/name").InnerText)
         Assert.AreEqual("down", first.SelectSingleNode("//listingcolumns/col1/sort/order").InnerText)
+        Assert.AreEqual("Rec", first.SelectSingleNode("//listingcolumns/col4/name").InnerText)
+        Assert.AreEqual("Paid", first.SelectSingleNode("//listingcolumns/col5/name").InnerText)
         Assert.AreEqual("L", first.SelectSingleNode("//combobox[name='Size']/default/key").InnerText)
 
         f.LoadFile(True, DataFile("full.mff"))
@@ -158,6 +162,11 @@ Imports System.Reflection
         Assert.AreEqual(0, f.names.Count)
         Assert.AreEqual(0, f.lookuptablecoll.Count)
         Assert.IsNull(Dialogs.FindEvent("CheckQty"))
+        ' The name box still holds its hint, which is no form name.
+        Using boxes As New MessageBoxes()
+            Assert.IsFalse(vaidateb4save())
+            Assert.AreEqual("You must first enter a form name to save the form!", boxes.Texts(0))
+        End Using
     End Sub
 
     <Test()> Public Sub EditedPropertiesAreKept()
@@ -190,8 +199,12 @@ Imports System.Reflection
     <Test()> Public Sub RenameFollowsIntoTheListingColumn()
         Dim f As Main_Form = Open("small.mff")
         f.Table1.SelectedCell = Cell(f, "Client")
-        f.txt_control_name.Text = "Customer"
-        ' Leaving the cell asks SetName through CanCellSelect.
+        f.txt_control_name.Text = "Cust""omer"
+        ' The name box drops the quote when it is validated; leaving the cell asks SetName through
+        ' CanCellSelect.
+        Using boxes As New MessageBoxes()
+            GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txt_control_name, New Object() {New ComponentModel.CancelEventArgs()})
+        End Using
         f.Table1.SelectedCell = f.Table1.GetCell(5, 0)
         Dim doc As XmlDocument = Save(f)
         Assert.AreEqual("Customer", doc.SelectSingleNode("//textbox/name").InnerText)
