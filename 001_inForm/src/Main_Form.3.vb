@@ -134,14 +134,15 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub LoadSlowResourcesInBackground()
-        ' The worker thread only calls Invoke, so loadsettings still runs on the UI thread. It
-        ' waits until the UI thread pumps messages, which is after Load returns.
+        ' The worker thread only posts the call with BeginInvoke and waits for it, so loadsettings
+        ' still runs on the UI thread (Mono's Invoke would run it on the worker). It waits until
+        ' the UI thread pumps messages, which is after Load returns.
         Dim t As New System.Threading.Thread(AddressOf ActionInvoker)
         t.Start(New Action(AddressOf LoadSlowResourcesSafe))
     End Sub
 
     Private Sub ActionInvoker(ByVal act As Action)
-        Me.Invoke(act)
+        Me.EndInvoke(Me.BeginInvoke(act))
     End Sub
 
     Private Sub LoadSlowResourcesSafe()

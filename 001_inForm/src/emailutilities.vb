@@ -498,25 +498,25 @@ Module EmailUtilities
     End Function
     Public Sub SetSettings(ByVal sets As EmailSettings)
         Main_Form.txt_pophost.Text = sets.Pop.Host
+        Main_Form.chk_popusessl.Checked = sets.Pop.UseSsl
         Main_Form.txt_popport.Text = CStr(sets.Pop.Port)
         Main_Form.txt_popuser.Text = sets.Pop.User
         Main_Form.txt_poppwd.Text = sets.Pop.Password
-        Main_Form.chk_popusessl.Checked = sets.Pop.UseSsl
 
         Main_Form.txt_smtphost.Text = sets.Smtp.Host
+        Main_Form.chk_smtpusessl.Checked = sets.Smtp.UseSsl
         Main_Form.txt_smtpport.Text = CStr(sets.Smtp.Port)
         Main_Form.txt_smtpuser.Text = sets.Smtp.User
         Main_Form.txt_smtppwd.Text = sets.Smtp.Password
-        Main_Form.chk_smtpusessl.Checked = sets.Smtp.UseSsl
         Main_Form.txt_smtp_fromaddress.Text = sets.Smtp.From
     End Sub
 
     Public Sub SetSettings1_23(ByVal sets As Settings_1_0_23)
         Main_Form.txt_smtphost.Text = sets.smtpserver
+        Main_Form.chk_smtpusessl.Checked = sets.ssl
         Main_Form.txt_smtpport.Text = CStr(sets.port)
         Main_Form.txt_smtpuser.Text = sets.username
         Main_Form.txt_smtppwd.Text = sets.pwd
-        Main_Form.chk_smtpusessl.Checked = sets.ssl
         Main_Form.txt_smtp_fromaddress.Text = sets.from
     End Sub
     ''' <summary>

@@ -30,19 +30,36 @@ Imports System.IO
         Directory.Delete(folder, True)
     End Sub
 
-    <Test()> Public Sub SettingsAreSavedAndLoadedAgain()
+    <Test()> Public Sub SettingsAreSavedAndLoadedAgainAtStart()
         Dim f As Main_Form = DesignerTest.Designer()
         f.txt_pophost.Text = "127.0.0.1"
         f.chk_popusessl.Checked = True
+        f.txt_popport.Text = "1995"
         f.txt_popuser.Text = "me"
+        f.chk_smtpusessl.Checked = True
+        f.txt_smtpport.Text = "465"
         EmailUtilities.savesettings()
         f.txt_smtphost.Text = ""
         f.txt_pophost.Text = ""
-        f.txt_popport.Text = ""
-        EmailUtilities.loadsettings()
+        f.chk_popusessl.Checked = False
+        f.chk_smtpusessl.Checked = False
+        ' The load that Form1_Load starts, waited for on this thread, which owns the form. Mono
+        ' raises Load before the form records the thread that made it, so the form is put in
+        ' that state for the while.
+        Assert.AreNotEqual(IntPtr.Zero, f.Handle)
+        Dim owner As Reflection.FieldInfo = GetType(Control).GetField("creator_thread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        owner.SetValue(f, Nothing)
+        GetType(Main_Form).GetMethod("LoadSlowResourcesInBackground", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+        Dim until As Date = Now.AddSeconds(10)
+        Do While f.txt_smtphost.Text = "" And Now < until
+            Application.DoEvents()
+        Loop
+        owner.SetValue(f, Threading.Thread.CurrentThread)
         Assert.AreEqual("127.0.0.1", f.txt_smtphost.Text)
         Assert.AreEqual("127.0.0.1", f.txt_pophost.Text)
-        Assert.AreEqual("995", f.txt_popport.Text)
+        Assert.AreEqual("1995", f.txt_popport.Text)
+        Assert.AreEqual("465", f.txt_smtpport.Text)
+        Assert.IsTrue(f.chk_popusessl.Checked And f.chk_smtpusessl.Checked)
         Assert.AreEqual("me", f.txt_popuser.Text)
     End Sub
 
