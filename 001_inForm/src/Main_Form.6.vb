@@ -298,11 +298,16 @@ Partial Public Class Main_Form
                     ctrl = curcell.Control
                     Dim tag As panel_combobox = CType(curcell.Tag, panel_combobox)
                     If ctrl IsNot Nothing AndAlso tbl.Equals(tag.bbLookupTable) Then
-                        ' For the selected cell the change goes through the manual-binding radio
-                        ' button the property panel shows. Other cells only get their bind flag
-                        ' cleared, and bbLookupTable keeps its reference in both cases.
+                        ' For the selected cell the change goes through the binding control that
+                        ' the property panel shows for its type: the manual-items radio button of a
+                        ' select box, the lookup check box of the others. Other cells only get
+                        ' their bind flag cleared.
                         If curcell.Equals(Table1.SelectedCell) Then
-                            RdBtnManual.Checked = True
+                            If tag.bbtype = "Select Box" Then
+                                RdBtnManual.Checked = True
+                            Else
+                                ChbIslookuptablebinded.Checked = False
+                            End If
                         Else
                             tag.bbIsLookupTableBinded = False
                         End If
@@ -343,8 +348,13 @@ Partial Public Class Main_Form
     Private Sub Lookuptablebinds_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Lookuptablebinds.PositionChanged
         ' On Mono a reset raises this at position -1 while the list has items, where Current throws.
         If Lookuptablebinds.Position > -1 AndAlso Lookuptablebinds.Current IsNot Nothing Then
+            ' Mono binds a grid again when its window is made, and then puts the data columns
+            ' after the placeholder, so the window is made before the first binding.
+            Dim gridwindow As IntPtr = DataGridViewLookupTable.Handle
             ' The old columns, including the previous placeholder, are cleared before rebinding.
-            ' Otherwise a second placeholder would sit among the data columns.
+            ' Otherwise a second placeholder would sit among the data columns. The new-record row
+            ' is taken away meanwhile: Mono's grid fails on a half-added one.
+            DataGridViewLookupTable.AllowUserToAddRows = False
             DataGridViewLookupTable.Columns.Clear()
             DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
             AddNewColumn()
@@ -370,6 +380,7 @@ Partial Public Class Main_Form
                 CType(Lookuptablebinds.Current, LookupTable).AddNewColumn(diallookupcol.TextBox1.Text)
                 ' Clearing DataSource and the columns before rebinding makes the grid generate a
                 ' column for the new field. The placeholder is then re-added so it stays last.
+                DataGridViewLookupTable.AllowUserToAddRows = False
                 DataGridViewLookupTable.DataSource = Nothing
                 DataGridViewLookupTable.Columns.Clear()
                 DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
@@ -392,7 +403,8 @@ Partial Public Class Main_Form
 
     ''' <summary>
     ''' This column is unbound and has no DataTable column behind it. It is read-only, fixed in
-    ''' width, and has a white selection color so selecting it shows no highlight.
+    ''' width, and has a white selection color so selecting it shows no highlight. It ends each
+    ''' rebuild of the grid, which then offers the new-record row again.
     ''' </summary>
     Private Sub AddNewColumn()
         Dim AddNewCoil As New DataGridViewColumn(New DataGridViewTextBoxCell)
@@ -403,11 +415,22 @@ Partial Public Class Main_Form
         AddNewCoil.Resizable = DataGridViewTriState.[False]
         AddNewCoil.DefaultCellStyle.SelectionBackColor = Color.White
         DataGridViewLookupTable.Columns.Add(AddNewCoil)
+        ' Mono's grid keeps its mark of a new record begun through the rebinding, though that
+        ' record is gone, and would then show the last record as the empty new-record row.
+        Dim newRecordBegun As Reflection.FieldInfo = GetType(DataGridView).GetField("new_row_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If newRecordBegun IsNot Nothing Then newRecordBegun.SetValue(DataGridViewLookupTable, False)
+        DataGridViewLookupTable.AllowUserToAddRows = True
     End Sub
 
     Private Sub DeleteSeletedRows()
+        ' A bound record is deleted, and the grid follows its table; Mono's grid would drop only
+        ' its own row. A row with no record behind it is dropped from the grid.
         For Each row As DataGridViewRow In DataGridViewLookupTable.SelectedRows
-            DataGridViewLookupTable.Rows.Remove(row)
+            If TypeOf row.DataBoundItem Is DataRowView Then
+                CType(row.DataBoundItem, DataRowView).Delete()
+            Else
+                DataGridViewLookupTable.Rows.Remove(row)
+            End If
         Next row
     End Sub
 
@@ -429,6 +452,7 @@ Partial Public Class Main_Form
                 End If
 
                 CType(Lookuptablebinds.Current, LookupTable).RemoveColumn(DataGridViewLookupTable.SelectedCells(0).ColumnIndex)
+                DataGridViewLookupTable.AllowUserToAddRows = False
                 DataGridViewLookupTable.DataSource = Nothing
                 DataGridViewLookupTable.Columns.Clear()
                 DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
@@ -606,6 +630,7 @@ Partial Public Class Main_Form
                 ' True. The grid is rebuilt only in that case, so a failed import leaves the grid
                 ' as it was.
                 If Lookuptablebinds.Current IsNot Nothing AndAlso diallkpimpdata.acm.FillDataTable(CType(Lookuptablebinds.Current, LookupTable).Table) Then
+                    DataGridViewLookupTable.AllowUserToAddRows = False
                     DataGridViewLookupTable.DataSource = Nothing
                     DataGridViewLookupTable.Columns.Clear()
                     DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
@@ -734,6 +759,9 @@ Partial Public Class Main_Form
             ShowLookupFields(Cmb_LookuptbleCmb, LstbLookupFieldcmb)
             If current_bbcontrol IsNot Nothing AndAlso current_bbcontrol.bbIsLookupTableBinded Then
                 current_bbcontrol.bbLookupTable = CType(Cmb_LookuptbleCmb.SelectedValue, LookupTable)
+                ' The filter shown is this control's own, which a new binding or table resets.
+                ChBLookupCmb.Checked = current_bbcontrol.bbIsFilterSelected
+                CmbFilterOrder.SelectedIndex = current_bbcontrol.bbLookupTableFilter - 1
                 LstbLookupFieldcmb_SelectedIndexChanged(sender, e)
             End If
         End If

@@ -62,6 +62,11 @@ Imports System.Reflection
         Next
     End Sub
 
+    Friend Shared Sub Click(ByVal button As Button)
+        ' Button.PerformClick does nothing on a form that is not shown.
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, New Object() {EventArgs.Empty})
+    End Sub
+
     <Test()> Public Sub CommandLineSaveOpensSavesAndExits()
         ' The output path holds a colon, as a drive letter does.
         Dim out As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ":1.mff")

@@ -25,6 +25,35 @@ Imports System.Xml
         Assert.AreEqual("2", kept.Table.Rows(2)("Count"))
     End Sub
 
+    <Test()> Public Sub TheGridKeepsItsPlaceholderLastAndDeletesTheChosenColumnAndRecord()
+        Dim f As Main_Form = DesignerTest.Open("full.mff")
+        Dim grid As DataGridView = f.DataGridViewLookupTable
+        ' The tab is shown, and the grid gets its window.
+        Assert.AreNotEqual(IntPtr.Zero, grid.Handle)
+        Assert.AreEqual({"Name", "Code", "Add New Column"}, grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
+        grid.CurrentCell = grid.Rows(0).Cells(1)
+        DesignerTest.Click(f.Btn_RemoveSelCol)
+        Assert.AreEqual({"Name", "Add New Column"}, grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
+        grid.ClearSelection()
+        grid.Rows(0).Selected = True
+        DesignerTest.Click(f.Btn_RemoveSeletedRows)
+        Assert.AreEqual(1, f.lookuptablecoll.GetLookuptableByName("Cities").Table.Rows.Count)
+        Assert.AreEqual("Rome", DesignerTest.Save(f).SelectSingleNode("//lookuptable[name='Cities']/data/lookuprow/Name").InnerText)
+    End Sub
+
+    <Test()> Public Sub RemovingATableUnbindsTheSelectedTextBox()
+        Dim f As Main_Form = DesignerTest.Open("full.mff")
+        f.Table1.SelectedCell = DesignerTest.Cell(f, "Customer")
+        Assert.IsTrue(f.ChbIslookuptablebinded.Checked)
+        f.ListBoxLkpTbls.SelectedIndex = 0
+        Using boxes As New MessageBoxes("Yes")
+            DesignerTest.Click(f.BtnRmvLkpTbl)
+        End Using
+        Assert.AreEqual(0, f.lookuptablecoll.Count)
+        Assert.IsFalse(f.ChbIslookuptablebinded.Checked)
+        Assert.IsNull(DesignerTest.Save(f).SelectSingleNode("//textbox[name='Customer']/databind"))
+    End Sub
+
     <Test()> Public Sub ASelectBoxIsBoundWithTheFirstFreeFilterOrder()
         Dim f As Main_Form = DesignerTest.Open("full.mff")
         Dim cities As LookupTable = f.lookuptablecoll.GetLookuptableByName("Cities")
@@ -32,8 +61,13 @@ Imports System.Xml
         Assert.IsNull(f.samefiltercontolname(cities, 1))
         Assert.IsNull(f.samefiltercontolname(cities, 0))
 
+        ' The box bound before shows its own filter; a newly bound one shows none.
+        f.Table1.SelectedCell = DesignerTest.Cell(f, "City")
+        Assert.IsTrue(f.ChBLookupCmb.Checked)
         DesignerTest.Drop(f, New ToolboxItem(GetType(ComboBox)), f.Table1.GetCell(8, 0), DragDropEffects.All)
         f.RdBtnBindLookuptable.Checked = True
+        Assert.IsFalse(f.ChBLookupCmb.Checked)
+        Assert.AreEqual(-1, f.CmbFilterOrder.SelectedIndex)
         f.LstbLookupFieldcmb.SelectedIndex = 1
         f.ChBLookupCmb.Checked = True
         Dim doc As XmlDocument = DesignerTest.Save(f)
