@@ -253,8 +253,7 @@ Partial Public Class Main_Form
                 If Not (MsgBox("Are you sure you would like to delete this lookup table?  It is being used by controls in your forms,and these controls will no longer retain a lookup configuration?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
                     Exit Sub
                 End If
-                ' Bindings are cleared only after the user confirms. RemoveCurrent then moves the
-                ' position, which rebuilds the grid for the next table.
+                ' Bindings are cleared only after the user confirms.
                 RemoveLookuptablereltions(CurItem)
             Else
                 If Not (MsgBox("Are you sure you would like to delete this lookup table?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
@@ -262,6 +261,9 @@ Partial Public Class Main_Form
                 End If
             End If
             Lookuptablebinds.RemoveCurrent()
+            ' RemoveCurrent changes the current table without always moving the position, so the
+            ' grid is rebuilt here for the table now current.
+            Lookuptablebinds_PositionChanged(Lookuptablebinds, EventArgs.Empty)
 
         End If
     End Sub

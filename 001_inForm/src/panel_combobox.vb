@@ -642,11 +642,11 @@ Public Class panel_combobox
                     .txt_value.Visible = True
                     .combo_uncheck_event.Visible = True
                     .group_lkptblbind.Visible = True
-                    .ChbIslookuptablebinded.Checked = Me.bbIsLookupTableBinded
                     If bbIsLookupTableBinded = True Then ' will be false if Loockup unbounded
                         ' Called only while bound, because bbLookupTable is Nothing otherwise.
                         .CmbLookuptableBindWithCell(bbLookupTable, Me.bbLookupTableFiled)
                     End If
+                    .ChbIslookuptablebinded.Checked = Me.bbIsLookupTableBinded
                 End With
             Case "Date"
                 If Not meloadedyet Then
@@ -782,10 +782,10 @@ Public Class panel_combobox
                     .txt_decimals.Visible = True
                     .combo_uncheck_event.Visible = True
                     .group_lkptblbind.Visible = True
-                    .ChbIslookuptablebinded.Checked = Me.bbIsLookupTableBinded
                     If bbIsLookupTableBinded = True Then ' will be false if Loockup unbounded
                         .CmbLookuptableBindWithCell(bbLookupTable, Me.bbLookupTableFiled)
                     End If
+                    .ChbIslookuptablebinded.Checked = Me.bbIsLookupTableBinded
                 End With
             Case "Check Box"
                 If Not meloadedyet Then
@@ -817,10 +817,10 @@ Public Class panel_combobox
                     .lbl_uncheck_event.Visible = True
                     .combo_uncheck_event.Visible = True
                     .group_lkptblbind.Visible = True
-                    .ChbIslookuptablebinded.Checked = Me.bbIsLookupTableBinded
                     If bbIsLookupTableBinded = True Then ' will be false if Loockup unbounded
                         .CmbLookuptableBindWithCell(bbLookupTable, Me.bbLookupTableFiled)
                     End If
+                    .ChbIslookuptablebinded.Checked = Me.bbIsLookupTableBinded
 
                 End With
             Case "Radio Button"

@@ -41,17 +41,29 @@ Imports System.Xml
         Assert.AreEqual("Rome", DesignerTest.Save(f).SelectSingleNode("//lookuptable[name='Cities']/data/lookuprow/Name").InnerText)
     End Sub
 
-    <Test()> Public Sub RemovingATableUnbindsTheSelectedTextBox()
+    <Test()> Public Sub SelectingControlsKeepsTheirBindingsAndRemovingATableUnbindsOnlyItsControls()
         Dim f As Main_Form = DesignerTest.Open("full.mff")
-        f.Table1.SelectedCell = DesignerTest.Cell(f, "Customer")
+        ' A box bound to Cities first, then the check box bound to Shops.
+        f.Table1.SelectedCell = DesignerTest.Cell(f, "City")
+        f.Table1.SelectedCell = DesignerTest.Cell(f, "Picked")
         Assert.IsTrue(f.ChbIslookuptablebinded.Checked)
-        f.ListBoxLkpTbls.SelectedIndex = 0
+        Dim bind As XmlNode = DesignerTest.Save(f).SelectSingleNode("//chkbox[name='Picked']/databind")
+        Assert.AreEqual("Shops", bind("datasource").InnerText)
+        Assert.AreEqual("Town", bind("datacolumn").InnerText)
+        ' A save leaves no cell selected.
+        f.Table1.SelectedCell = DesignerTest.Cell(f, "Picked")
+        DesignerTest.Click(f.BntShowlookupsection)
         Using boxes As New MessageBoxes("Yes")
             DesignerTest.Click(f.BtnRmvLkpTbl)
         End Using
-        Assert.AreEqual(0, f.lookuptablecoll.Count)
         Assert.IsFalse(f.ChbIslookuptablebinded.Checked)
-        Assert.IsNull(DesignerTest.Save(f).SelectSingleNode("//textbox[name='Customer']/databind"))
+        Assert.AreSame(f.lookuptablecoll.GetLookuptableByName("Cities").Table, f.DataGridViewLookupTable.DataSource)
+        Dim doc As XmlDocument = DesignerTest.Save(f)
+        Assert.IsNull(doc.SelectSingleNode("//chkbox[name='Picked']/databind"))
+        Assert.IsNull(doc.SelectSingleNode("//lookuptable[name='Shops']"))
+        Assert.AreEqual(2, doc.SelectNodes("//lookuptable[name='Cities']/data/lookuprow").Count)
+        Assert.AreEqual("Cities", doc.SelectSingleNode("//textbox[name='Customer']/databind/datasource").InnerText)
+        Assert.AreEqual("Cities", doc.SelectSingleNode("//combobox[name='City']/databind/datasource").InnerText)
     End Sub
 
     <Test()> Public Sub ASelectBoxIsBoundWithTheFirstFreeFilterOrder()
