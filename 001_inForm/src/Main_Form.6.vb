@@ -354,12 +354,8 @@ Partial Public Class Main_Form
             ' after the placeholder, so the window is made before the first binding.
             Dim gridwindow As IntPtr = DataGridViewLookupTable.Handle
             ' The old columns, including the previous placeholder, are cleared before rebinding.
-            ' Otherwise a second placeholder would sit among the data columns. The new-record row
-            ' is taken away meanwhile: Mono's grid fails on a half-added one.
-            DataGridViewLookupTable.AllowUserToAddRows = False
-            DataGridViewLookupTable.Columns.Clear()
-            DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
-            AddNewColumn()
+            ' Otherwise a second placeholder would sit among the data columns.
+            RebindLookupGrid()
             ' Built-in header sorting is switched off. Sorting goes through SmartSort from the
             ' context menu, and a header click is reserved for adding a column.
             TurnOffBaseSort()
@@ -382,11 +378,7 @@ Partial Public Class Main_Form
                 CType(Lookuptablebinds.Current, LookupTable).AddNewColumn(diallookupcol.TextBox1.Text)
                 ' Clearing DataSource and the columns before rebinding makes the grid generate a
                 ' column for the new field. The placeholder is then re-added so it stays last.
-                DataGridViewLookupTable.AllowUserToAddRows = False
-                DataGridViewLookupTable.DataSource = Nothing
-                DataGridViewLookupTable.Columns.Clear()
-                DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
-                AddNewColumn()
+                RebindLookupGrid()
                 TurnOffBaseSort()
 
             End If
@@ -402,6 +394,18 @@ Partial Public Class Main_Form
 
     End Sub
 
+
+    ''' <summary>
+    ''' Binds the grid again to the current table, with columns made anew and the placeholder last.
+    ''' The new-record row is taken away meanwhile: Mono's grid fails on a half-added one.
+    ''' </summary>
+    Private Sub RebindLookupGrid()
+        DataGridViewLookupTable.AllowUserToAddRows = False
+        DataGridViewLookupTable.DataSource = Nothing
+        DataGridViewLookupTable.Columns.Clear()
+        DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
+        AddNewColumn()
+    End Sub
 
     ''' <summary>
     ''' This column is unbound and has no DataTable column behind it. It is read-only, fixed in
@@ -454,11 +458,7 @@ Partial Public Class Main_Form
                 End If
 
                 CType(Lookuptablebinds.Current, LookupTable).RemoveColumn(DataGridViewLookupTable.SelectedCells(0).ColumnIndex)
-                DataGridViewLookupTable.AllowUserToAddRows = False
-                DataGridViewLookupTable.DataSource = Nothing
-                DataGridViewLookupTable.Columns.Clear()
-                DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
-                AddNewColumn()
+                RebindLookupGrid()
 
             End If
         End If
@@ -632,11 +632,7 @@ Partial Public Class Main_Form
                 ' True. The grid is rebuilt only in that case, so a failed import leaves the grid
                 ' as it was.
                 If Lookuptablebinds.Current IsNot Nothing AndAlso diallkpimpdata.acm.FillDataTable(CType(Lookuptablebinds.Current, LookupTable).Table) Then
-                    DataGridViewLookupTable.AllowUserToAddRows = False
-                    DataGridViewLookupTable.DataSource = Nothing
-                    DataGridViewLookupTable.Columns.Clear()
-                    DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
-                    AddNewColumn()
+                    RebindLookupGrid()
                 End If
             End If
         End If
