@@ -405,12 +405,16 @@ Partial Public Class Main_Form
         DataGridViewLookupTable.Columns.Clear()
         DataGridViewLookupTable.DataSource = CType(Lookuptablebinds.Current, LookupTable).Table
         AddNewColumn()
+        ' Mono's grid keeps its mark of a new record begun through the rebinding, though that
+        ' record is gone, and would then show the last record as the empty new-record row.
+        Dim newRecordBegun As Reflection.FieldInfo = GetType(DataGridView).GetField("new_row_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If newRecordBegun IsNot Nothing Then newRecordBegun.SetValue(DataGridViewLookupTable, False)
+        DataGridViewLookupTable.AllowUserToAddRows = True
     End Sub
 
     ''' <summary>
     ''' This column is unbound and has no DataTable column behind it. It is read-only, fixed in
-    ''' width, and has a white selection color so selecting it shows no highlight. It ends each
-    ''' rebuild of the grid, which then offers the new-record row again.
+    ''' width, and has a white selection color so selecting it shows no highlight.
     ''' </summary>
     Private Sub AddNewColumn()
         Dim AddNewCoil As New DataGridViewColumn(New DataGridViewTextBoxCell)
@@ -421,11 +425,6 @@ Partial Public Class Main_Form
         AddNewCoil.Resizable = DataGridViewTriState.[False]
         AddNewCoil.DefaultCellStyle.SelectionBackColor = Color.White
         DataGridViewLookupTable.Columns.Add(AddNewCoil)
-        ' Mono's grid keeps its mark of a new record begun through the rebinding, though that
-        ' record is gone, and would then show the last record as the empty new-record row.
-        Dim newRecordBegun As Reflection.FieldInfo = GetType(DataGridView).GetField("new_row_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If newRecordBegun IsNot Nothing Then newRecordBegun.SetValue(DataGridViewLookupTable, False)
-        DataGridViewLookupTable.AllowUserToAddRows = True
     End Sub
 
     Private Sub DeleteSeletedRows()
