@@ -149,9 +149,9 @@ namespace SplitterTable
 			{
 				if (RowsCount <= 0) return 0;
 				int h = 0;
-				for (int i = 0; i < rows.Count - 1; i++)
+				for (int i = 0; i < rows.Count; i++)
 					h += rheights[i];
-				return h + RowsCount * RowsSpasing + tablePadding * 2 + 26;
+				return h + RowsCount * RowsSpasing + tablePadding * 2 + 1;
 			}
 		}
 
@@ -202,7 +202,7 @@ namespace SplitterTable
 			{
 				for (int cnt = 0; cnt < RowsCount; cnt++)
 				{
-					if (rheights[cnt] != rowsHeigth)
+					if (rheights[cnt] == rowsHeigth)
 						rheights[cnt] = value;
 				}
 				rowsHeigth = value;
@@ -497,6 +497,8 @@ namespace SplitterTable
 									gr.DrawString(cnt_control.Text, cnt_control.Font, new SolidBrush(cnt_control.ForeColor), 0, (c1.Height - ht) / 2);
 								}
 
+								gr.Dispose();
+								if (c1.Bitmap != null) c1.Bitmap.Dispose();
 								c1.Bitmap = bitm;
 							}
 
@@ -528,8 +530,9 @@ namespace SplitterTable
 						Rectangle rec_cell = new Rectangle(cell.X - HScroll.Value, cell.Y - VScroll.Value, cell.Width, rheights[cnt]);
 						Pen penc = celpen;
 						if (cell == SelectedCell)
-							penc = new Pen(new SolidBrush(selectedColor));
+							penc = new Pen(selectedColor);
 						g.DrawRectangle(penc, rec_cell);
+						if (penc != celpen) penc.Dispose();
 					}
 				}
 				cell_y += rheights[cnt] + rowsSpasing;
@@ -538,8 +541,8 @@ namespace SplitterTable
 			// so no cell content shows through the gap.
 			if (VScroll.Visible && HScroll.Visible)
 			{
-				g.FillRectangle(new SolidBrush(BackColor), HScroll.Top, VScroll.Left,
-								scroll_width, scroll_width);
+				using (Brush corner = new SolidBrush(BackColor))
+					g.FillRectangle(corner, VScroll.Left, HScroll.Top, scroll_width, scroll_width);
 			}
 			g.DrawRectangle(pen, 0, 0, Width - 1, Height - 1);
 
@@ -548,7 +551,8 @@ namespace SplitterTable
 			if (VFixer > 0 && !IsShiftPressed)
 			{
 				int ql = VFixer - HScroll.Value;
-				g.DrawLine(new Pen(new SolidBrush(VFixerColor), 2), new Point(ql, 0), new Point(ql, this.Size.Height));
+				using (Pen guide = new Pen(VFixerColor, 2))
+					g.DrawLine(guide, new Point(ql, 0), new Point(ql, this.Size.Height));
 			}
 
 			//check _hasstructurealStructuralChanges
@@ -573,7 +577,8 @@ namespace SplitterTable
 				// a toolbox item.
 				if (e.AllowedEffect == DragDropEffects.Copy)
 				{
-					cell = (TableCell)objs;
+					cell = objs as TableCell;
+					if (cell == null) return;
 					Type control_type = cell.Control.GetType();
 					toolbar_item = new ToolboxItem(control_type);
 				}
@@ -614,8 +619,10 @@ namespace SplitterTable
 					}
 					else
 					{
-						Control cnt = (Control)objs;
-						if (!SetControl(cnt, selecte_cell)) return;
+						// Data from another program, such as text or files, is no control and is
+						// not dropped.
+						Control cnt = objs as Control;
+						if (cnt == null || !SetControl(cnt, selecte_cell)) return;
 						if (CellDraged != null)
 						{
 							CellDraged(selecte_cell, null);
@@ -865,11 +872,11 @@ namespace SplitterTable
 			// Client coordinates are turned into table coordinates by adding the scroll offsets.
 			x += HScroll.Value;
 			y += VScroll.Value;
-			int row = 0;
+			int row = rows.Count;
 			int bottom = 0;
 			for (int i = 0; i < rows.Count; i++)
 			{
-				// When y is below the last row, row stays 0, so clicks under the table hit row 0.
+				// When y is below the last row, row stays past the last row, so no cell is hit.
 				bottom += rheights[i] + rowsSpasing;
 				if (y < bottom)
 				{
@@ -896,6 +903,7 @@ namespace SplitterTable
 					}
 				}
 			}
+			__resize = false;
 			return null;
 		}
 
@@ -1363,8 +1371,8 @@ namespace SplitterTable
 		/// </summary>
 		public void Clear()
 		{
-			// rheights is not cleared here.
 			rows.Clear();
+			rheights.Clear();
 			cols_count = 0;
 		}
 		#endregion

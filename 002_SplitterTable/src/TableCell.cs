@@ -30,6 +30,7 @@ namespace SplitterTable
 		public Control Control
 		{ 
 			set{
+				if(c!=null) c.TextChanged-=new EventHandler(c_TextChanged);
 				c = value;
 				if(c!=null){
 					// Text edits make the cached picture stale.
