@@ -5,7 +5,7 @@ Public Class EmailBox
 
     Public Overrides Property MaxLength As Integer
         Get
-            Return 1000
+            Return MyBase.MaxLength
         End Get
         Set(value As Integer)
             MyBase.MaxLength = value

@@ -130,14 +130,14 @@ Public Class Events_Management
         If Me.tb_event.Text <> "" Then
 
             For Each i As bbevent In ListBoxEvents.Items
-                If Me.tb_event.Text = i.name Then
+                If IIf(ComboBox1.Text = "MAIN", "", ComboBox1.Text + ".") & Me.tb_event.Text = i.name Then
                     MsgBox("You already have an event defined with that name.  Please choose a different name")
                     ListBoxEvents.SelectedItem = i
                     Exit Sub
                 End If
             Next
-            ' The stored name carries the sub-screen prefix, such as "Page2.Total". Ensure then
-            ' skips it silently if that full name already exists.
+            ' The stored name carries the sub-screen prefix, such as "Page2.Total", and the check
+            ' above compares that full name.
             If ComboBox1.Text = "MAIN" Then
                 Ensure(Me.tb_event.Text)
             Else
@@ -167,9 +167,12 @@ Public Class Events_Management
                 Dim isUsed As Boolean = False
                 For Each kvp As KeyValuePair(Of String, SplitterTable.Table) In Main_Form.Tables
                     For Each c As panel_combobox In kvp.Value.ControlTags
-                        ' A match on either slot resets both slots to "-None-".
-                        If (c.bbonevent = evname) Or (c.bbonuncheckevent = evname) Then
+                        ' Only the slot that used the event is reset to "-None-".
+                        If c.bbonevent = evname Then
                             c.bbonevent = "-None-"
+                            isUsed = True
+                        End If
+                        If c.bbonuncheckevent = evname Then
                             c.bbonuncheckevent = "-None-"
                             isUsed = True
                         End If
@@ -286,6 +289,7 @@ Public Class Events_Management
                 Case "Show", "Hide"
                     If Me.ListBoxControls.SelectedItem Is Nothing Then
                         MsgBox("Please pick a control to add this action for!")
+                        Exit Sub
                     End If
                 Case "Set Value"
                     If Me.tb_value.Text = "" And Me.cb_value.Text = "" Then

@@ -51,7 +51,7 @@ Module FileUtilities
 
 
         rez = "<form>" & Chr(10)
-        rez = rez & "<name>" + Main_Form.txt_formname2.Text & "</name>" & Chr(10)
+        rez = rez & "<name>" + Security.SecurityElement.Escape(Main_Form.txt_formname2.Text) & "</name>" & Chr(10)
         Dim elementtext As String
         ' Written as "True" or "False", the exact strings openformelement compares against.
         If Main_Form.chk_allowrename.Checked = False Then elementtext = "False" Else elementtext = "True"
@@ -108,6 +108,7 @@ Module FileUtilities
         ElseIf Main_Form.radio_mmddyyyy.Checked = True Then
             rez = rez & "<dateformat>mmddyyyy</dateformat>" & Chr(10)
         End If
+        elementtext = ""
         If Main_Form.radio_instancedeletable_always.Checked = True Then
             elementtext = "Always"
         ElseIf Main_Form.radio_instancedeletable_onsend.Checked = True Then
@@ -280,6 +281,7 @@ Module FileUtilities
         ' generatecontrolsxml runs once to detect "STOP" and again to produce the text, so the
         ' main grid is walked twice.
         If generatecontrolsxml(Main_Form.Table1) = "STOP" Then
+            Main_Form.cb_Screens.SelectedIndex = old_screenIndex
             Return "STOP"
         Else
             rez = rez & generatecontrolsxml(Main_Form.Table1)
@@ -289,7 +291,12 @@ Module FileUtilities
                     ' Each subform's screen is selected before its XML is built. The main form's
                     ' key is skipped because its grid was already written from Table1 above.
                     Main_Form.cb_Screens.SelectedIndex = Main_Form.cb_Screens.Items.IndexOf(kvp.Key)
-                    rez = rez & generatesubformxml(kvp.Key, kvp.Value)
+                    Dim subformxml As String = generatesubformxml(kvp.Key, kvp.Value)
+                    If subformxml = "STOP" Then
+                        Main_Form.cb_Screens.SelectedIndex = old_screenIndex
+                        Return "STOP"
+                    End If
+                    rez = rez & subformxml
                 End If
             Next
 
@@ -408,7 +415,8 @@ Module FileUtilities
 
     ''' <summary>
     ''' The name is written first because the loader switches to the subform as soon as it reads it,
-    ''' before the events and rows that follow.
+    ''' before the events and rows that follow. A radio button without an option group makes it
+    ''' return "STOP", as generatecontrolsxml does.
     ''' </summary>
     Function generatesubformxml(ByVal formName As String, ByVal t As SplitterTable.Table) As String
 
@@ -418,7 +426,9 @@ Module FileUtilities
 
         rez = rez & generateEventsxml(formName)
 
-        rez = rez & generatecontrolsxml(t)
+        Dim controlsxml As String = generatecontrolsxml(t)
+        If controlsxml = "STOP" Then Return "STOP"
+        rez = rez & controlsxml
         rez = rez & "</subform>"
         Return rez
 
@@ -516,7 +526,7 @@ Module FileUtilities
                             xml = xml & "<editable>" & CStr(Panelcontrols2(row_increment, column_increment).bbeditable) & "</editable>" & Chr(10)
                             xml = xml & "<last>" & CStr(Panelcontrols2(row_increment, column_increment).bbuselast) & "</last>" & Chr(10)
                             If Panelcontrols2(row_increment, column_increment).bbdefaultvalue <> "" Then
-                                xml = xml & "<default>" & Panelcontrols2(row_increment, column_increment).bbdefaultvalue & "</default>" & Chr(10)
+                                xml = xml & "<default>" & Security.SecurityElement.Escape(Panelcontrols2(row_increment, column_increment).bbdefaultvalue) & "</default>" & Chr(10)
                             End If
                             xml = xml & "<length>" & CStr(Panelcontrols2(row_increment, column_increment).bblength) & "</length>" & Chr(10)
                             xml = xml & "<required>" & CStr(Panelcontrols2(row_increment, column_increment).bbrequired) & "</required>" & Chr(10)
@@ -538,7 +548,7 @@ Module FileUtilities
                             xml = xml & "<last>" & CStr(Panelcontrols2(row_increment, column_increment).bbuselast) & "</last>" & Chr(10)
                             xml = xml & "<editable>" & CStr(Panelcontrols2(row_increment, column_increment).bbeditable) & "</editable>" & Chr(10)
                             If Panelcontrols2(row_increment, column_increment).bbdefaultvalue <> "" Then
-                                xml = xml & "<default>" & Panelcontrols2(row_increment, column_increment).bbdefaultvalue & "</default>" & Chr(10)
+                                xml = xml & "<default>" & Security.SecurityElement.Escape(Panelcontrols2(row_increment, column_increment).bbdefaultvalue) & "</default>" & Chr(10)
                             End If
                             xml = xml & "<length>" & CStr(Panelcontrols2(row_increment, column_increment).bblength) & "</length>" & Chr(10)
                             xml = xml & "<required>" & CStr(Panelcontrols2(row_increment, column_increment).bbrequired) & "</required>" & Chr(10)
@@ -565,7 +575,7 @@ Module FileUtilities
                             If Panelcontrols2(row_increment, column_increment).bbbold = CBool("True") Then xml = xml & "<B>"
                             If Panelcontrols2(row_increment, column_increment).bbitalic = CBool("True") Then xml = xml & "<I>"
                             If Panelcontrols2(row_increment, column_increment).bbunderline = CBool("True") Then xml = xml & "<U>"
-                            xml = xml & Panelcontrols2(row_increment, column_increment).bblabel
+                            xml = xml & Security.SecurityElement.Escape(Panelcontrols2(row_increment, column_increment).bblabel)
                             If Panelcontrols2(row_increment, column_increment).bbunderline = CBool("True") Then xml = xml & "</U>"
                             If Panelcontrols2(row_increment, column_increment).bbitalic = CBool("True") Then xml = xml & "</I>"
                             If Panelcontrols2(row_increment, column_increment).bbbold = CBool("True") Then xml = xml & "</B>"
@@ -595,8 +605,8 @@ Module FileUtilities
                                     Else
                                         xml = xml & "<item>" & Chr(10)
                                     End If
-                                    xml = xml & "<text>" & addcollectionitem.optiontext & "</text>" & Chr(10)
-                                    xml = xml & "<key>" & addcollectionitem.optionkey & "</key>" & Chr(10)
+                                    xml = xml & "<text>" & Security.SecurityElement.Escape(addcollectionitem.optiontext) & "</text>" & Chr(10)
+                                    xml = xml & "<key>" & Security.SecurityElement.Escape(addcollectionitem.optionkey) & "</key>" & Chr(10)
 
                                     ' length is the longest option text and at least 1. For
                                     ' example, options "Yes" and "Maybe" give 5.
@@ -710,7 +720,7 @@ Module FileUtilities
                                     If Panelcontrols2(row_increment, column_increment).bbdefaultvalue = "" Then
                                         xml = xml & "<selectedvalue>Empty</selectedvalue>" & Chr(10)
                                     Else
-                                        xml = xml & "<selectedvalue>" & Panelcontrols2(row_increment, column_increment).bbdefaultvalue & "</selectedvalue>" & Chr(10)
+                                        xml = xml & "<selectedvalue>" & Security.SecurityElement.Escape(Panelcontrols2(row_increment, column_increment).bbdefaultvalue) & "</selectedvalue>" & Chr(10)
                                     End If
                                     xml = xml & "</optionradio>" & Chr(10)
 
@@ -729,7 +739,7 @@ there_is_a_weird_radiobutton_in_the_form:
                             xml = xml & "<visible>" & CStr(Panelcontrols2(row_increment, column_increment).bbvisible) & "</visible>" & Chr(10)
                             ' Without a default value, the button shows its name.
                             If Panelcontrols2(row_increment, column_increment).bbdefaultvalue <> "" Then
-                                xml = xml & "<text>" & Panelcontrols2(row_increment, column_increment).bbdefaultvalue & "</text>" & Chr(10)
+                                xml = xml & "<text>" & Security.SecurityElement.Escape(Panelcontrols2(row_increment, column_increment).bbdefaultvalue) & "</text>" & Chr(10)
                             Else
                                 xml = xml & "<text>" & Panelcontrols2(row_increment, column_increment).bbname & "</text>" & Chr(10)
                             End If
@@ -745,7 +755,7 @@ there_is_a_weird_radiobutton_in_the_form:
                             xml = xml & "<visible>" & CStr(Panelcontrols2(row_increment, column_increment).bbvisible) & "</visible>" & Chr(10)
                             xml = xml & "<text>"
                             If Panelcontrols2(row_increment, column_increment).bbtextlink <> "" Then
-                                xml = xml & Panelcontrols2(row_increment, column_increment).bbtextlink
+                                xml = xml & Security.SecurityElement.Escape(Panelcontrols2(row_increment, column_increment).bbtextlink)
                             Else
                                 xml = xml & "Text Link"
                             End If

@@ -24,13 +24,16 @@ Module FileUtilitiesEx
     ''' Writes the form definition to fn. Only DataAndSchema wraps it in &lt;application&gt; with
     ''' the profile, recipients and lookup table rows; every other mode writes a bare &lt;form&gt;
     ''' root. Any exception, including the unassigned radio button error from savecontrolsxml, is
-    ''' shown in a message box and not rethrown.
+    ''' shown in a message box and not rethrown, and False is returned. The document is written
+    ''' beside fn first, so a failed save leaves the file at fn as it was.
     ''' </summary>
-    Public Sub Saveappxml(ByVal fn As String, Optional ByVal IcldLkuptbls As IncludeLookuptables = IncludeLookuptables.DataAndSchema)
+    Public Function Saveappxml(ByVal fn As String, Optional ByVal IcldLkuptbls As IncludeLookuptables = IncludeLookuptables.DataAndSchema) As Boolean
         Dim writer As XmlTextWriter = Nothing
+        Dim saved As Boolean = False
+        Dim i2 As Integer = Main_Form.cb_Screens.SelectedIndex
         Try
             'Create an XmlTextWriter to create the XML file
-            writer = New XmlTextWriter(fn, Nothing)
+            writer = New XmlTextWriter(fn & ".tmp", Nothing)
             writer.Formatting = Formatting.Indented
             Dim i As Integer
             If (IcldLkuptbls = IncludeLookuptables.DataAndSchema) Then
@@ -53,6 +56,7 @@ Module FileUtilitiesEx
                 End If
                 writer.WriteFullEndElement() '</application> 
             End If
+            saved = True
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
@@ -61,14 +65,16 @@ Module FileUtilitiesEx
                 writer.Close()
             End If
         End Try
-        Dim i2 As Integer
-        i2 = Main_Form.cb_Screens.SelectedIndex
+        If saved Then File.Copy(fn & ".tmp", fn, True)
+        File.Delete(fn & ".tmp")
+        ' i2 is the screen selected before the save, which a failed save may not have put back.
         ' Setting a different index first makes the second assignment a real change, so the screen
         ' selection handler runs again and the designer refreshes after the save. If the index is
         ' already 0, neither assignment is a change.
         Main_Form.cb_Screens.SelectedIndex = 0
         Main_Form.cb_Screens.SelectedIndex = i2
-    End Sub
+        Return saved
+    End Function
 
     ''' <summary>
     ''' Writes the main &lt;form&gt; element with settings, listing columns, datasources, events,
@@ -139,6 +145,7 @@ Module FileUtilitiesEx
         ElseIf Main_Form.radio_mmddyyyy.Checked = True Then
             Writter.WriteElementString("dateformat", "mmddyyyy")
         End If
+        Result = ""
         If Main_Form.radio_instancedeletable_always.Checked Then
             Result = "Always"
         ElseIf Main_Form.radio_instancedeletable_onsend.Checked Then
@@ -148,9 +155,9 @@ Module FileUtilitiesEx
         ElseIf Main_Form.radio_instancedeletable_never.Checked Then
             Result = "Never"
         End If
-        ' Result still holds the submit type when no instance deletable option is checked, and
-        ' that value is written here.
-        Writter.WriteElementString("instancedeletable", Result)
+        If Result <> "" Then
+            Writter.WriteElementString("instancedeletable", Result)
+        End If
         If Not Main_Form.chk_useemail.Checked Then
             Result = "No"
         ElseIf Main_Form.chk_useemail.Checked Then
@@ -1039,17 +1046,17 @@ Module FileUtilitiesEx
 
 #Region "GetWriteableValue"
     ''' <summary>
-    ''' Nothing and DBNull become an empty field. Only a comma triggers quoting, e.g. a,b is written
-    ''' as "a,b" and ab as ab.
+    ''' Nothing and DBNull become an empty field. A comma, quote or line break triggers quoting, and
+    ''' quotes are doubled, e.g. a,b is written as "a,b", a"b as "a""b" and ab as ab.
     ''' </summary>
     Public Function GetWriteableValue(ByVal o As Object) As String
         If o Is Nothing OrElse IsDBNull(o) Then
             Return ""
         Else
-            If o.ToString.IndexOf(","c) = -1 Then
+            If o.ToString.IndexOfAny({","c, Chr(34), ControlChars.Cr, ControlChars.Lf}) = -1 Then
                 Return o.ToString
             Else
-                Return """" & o.ToString & """"
+                Return Chr(34) & o.ToString.Replace(Chr(34), Chr(34) & Chr(34)) & Chr(34)
             End If
         End If
     End Function

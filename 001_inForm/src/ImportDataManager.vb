@@ -36,8 +36,11 @@ Public Class ImportDataManager
         Dim dtblTables As DataTable
         ' The restriction keeps only user tables of type TABLE, leaving out views and system
         ' tables.
-        dtblTables = _connOleDb.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
-        _connOleDb.Close()
+        Try
+            dtblTables = _connOleDb.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
+        Finally
+            _connOleDb.Close()
+        End Try
 
         If srcFileName.ToLower.EndsWith(".csv") Then
             Dim TableName As String = srcFileName.Substring(srcFileName.LastIndexOf("\") + 1)
@@ -67,10 +70,9 @@ Public Class ImportDataManager
                 Throw New Exception(_connOleDb.ConnectionString + " DataSource has not""" + value + """table")
             End If
             If value.Equals(_CurrentTable) Then Return
-            _CurrentTable = value
 
             'FillCurrentColumns
-            Dim commRead As New OleDbCommand("SELECT * FROM [" + _CurrentTable + "]", _connOleDb)
+            Dim commRead As New OleDbCommand("SELECT * FROM [" + value + "]", _connOleDb)
             Try
                 _connOleDb.Open()
                 Dim dRead As OleDbDataReader
@@ -79,6 +81,9 @@ Public Class ImportDataManager
                 For i As Integer = 0 To dRead.FieldCount - 1
                     ImptColumns.Add(New ImprtColumn(dRead.GetName(i)))
                 Next
+                ' Taken only once its columns are read, so a failed read keeps the old table and
+                ' columns, and setting the same table again retries.
+                _CurrentTable = value
             Catch ex As Exception
                 MsgBox(ex.ToString, MsgBoxStyle.Critical)
             Finally
@@ -92,9 +97,9 @@ Public Class ImportDataManager
     ''' and False is returned.
     ''' </summary>
     Public Function FillDataTable(ByRef dttbl As DataTable) As Boolean
-        dttbl.TableName = "none"
         If dttbl.Rows.Count > 0 Or dttbl.Columns.Count > 0 Then
             If (MsgBox("Importing data from a Lookup Table will remove any data you currently have for this lookup Table.  Are you sure you would like to proceed?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
+                dttbl.TableName = "none"
                 'erase data
                 dttbl = New DataTable
                 Dim userCmd As New OleDbCommand(GetCommandString(), _connOleDb)

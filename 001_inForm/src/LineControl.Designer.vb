@@ -9,6 +9,7 @@ Partial Class LineControl
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            If disposing Then pen.Dispose()
         Finally
             MyBase.Dispose(disposing)
         End Try

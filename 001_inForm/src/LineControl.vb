@@ -2,7 +2,7 @@
 Public Class LineControl
     Inherits Control
 
-    Dim pen As New Pen(New SolidBrush(Color.Black))
+    Dim pen As New Pen(Color.Black)
 
     Public Sub New()
         MyBase.New()

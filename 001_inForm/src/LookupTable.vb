@@ -85,10 +85,11 @@ Public Class LookupTable
             Next
         Else
             If IsDesc Then
-                ' Caption defaults to the column name, which the sort expression needs.
-                tmpTable.DefaultView.Sort = _Table.Columns(ColId).Caption + " DESC"
+                ' Caption defaults to the column name, which the sort expression needs in brackets
+                ' when it holds a space or another special character.
+                tmpTable.DefaultView.Sort = "[" + _Table.Columns(ColId).Caption + "] DESC"
             Else
-                tmpTable.DefaultView.Sort = _Table.Columns(ColId).Caption
+                tmpTable.DefaultView.Sort = "[" + _Table.Columns(ColId).Caption + "]"
             End If
             _Table.Rows.Clear()
             For i As Integer = 0 To tmpTable.DefaultView.Count - 1

@@ -842,7 +842,7 @@ Partial Class Main_Form
         'Link_ConfigureEmail2
         '
         Me.Link_ConfigureEmail2.AutoSize = True
-        Me.Link_ConfigureEmail2.Location = New System.Drawing.Point(452, 147)
+        Me.Link_ConfigureEmail2.Location = New System.Drawing.Point(430, 110)
         Me.Link_ConfigureEmail2.Name = "Link_ConfigureEmail2"
         Me.Link_ConfigureEmail2.Size = New System.Drawing.Size(110, 13)
         Me.Link_ConfigureEmail2.TabIndex = 29

@@ -481,17 +481,18 @@ Partial Public Class Main_Form
             If SaveFileDialog_Mff.ShowDialog() = DialogResult.OK Then
 
                 savefilepath = SaveFileDialog_Mff.FileName
-                savetofile(SaveFileDialog_Mff.FileName())
-                MsgBox("Your File was Sucessfully Saved.", MsgBoxStyle.Information)
+                If savetofile(SaveFileDialog_Mff.FileName()) Then
+                    MsgBox("Your File was Sucessfully Saved.", MsgBoxStyle.Information)
+                End If
             End If
         End If
     End Sub
-    Friend Sub savetofile(ByVal filepath As String)
+    Friend Function savetofile(ByVal filepath As String) As Boolean
         ' Manual and command-line saves both go through here and always include lookup tables with
-        ' data and schema.
-        Saveappxml(filepath, IncludeLookuptables.DataAndSchema)
+        ' data and schema. False means the save failed and the file was left as it was.
+        Return Saveappxml(filepath, IncludeLookuptables.DataAndSchema)
 
-    End Sub
+    End Function
 
     Private Sub combo_listcol1_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_listcol1.GotFocus
         ' The list is rebuilt on every focus so it reflects the grid's current fields and option

@@ -687,9 +687,8 @@ Partial Public Class Main_Form
 
     Private Function validateformxml() As Boolean
 
-        ' Only columns 1 to 4 count toward the rule that at least one listing column is required.
-        ' Choosing column 5 alone does not pass.
-        If (combo_listcol1.Text = "" And Combo_listcol2.Text = "" And combo_listcol3.Text = "" And combo_listcol4.Text = "") Then
+        ' Any one of the five listing columns meets the rule that one is required.
+        If (combo_listcol1.Text = "" And Combo_listcol2.Text = "" And combo_listcol3.Text = "" And combo_listcol4.Text = "" And combo_listcol5.Text = "") Then
             MsgBox("You Must Select at least One Listing Column from the Appliction Design Page.  Listing Columns are required so that you can view and seach for completed records in your applications.")
             Return False
         End If

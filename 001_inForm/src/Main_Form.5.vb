@@ -243,6 +243,7 @@ Partial Public Class Main_Form
          mys = Replace(mys, "=", "")
          mys = Replace(mys, "&", "")
          mys = Replace(mys, "#", "")
+         mys = Replace(mys, Chr(34), "")
          mytextbox.Text = mys
       End If
    End Sub
@@ -391,9 +392,8 @@ Partial Public Class Main_Form
          MsgBox("You Must First Choose A Name for Your Application")
 
       Else
-         ' Only the first four listing columns count here; a choice in combo_listcol5 alone does
-         ' not pass.
-         If (combo_listcol1.Text = "" And Combo_listcol2.Text = "" And combo_listcol3.Text = "" And combo_listcol4.Text = "") Then
+         ' Any one of the five listing columns passes.
+         If (combo_listcol1.Text = "" And Combo_listcol2.Text = "" And combo_listcol3.Text = "" And combo_listcol4.Text = "" And combo_listcol5.Text = "") Then
             MsgBox("You Must Select at least One Listing Column from the Application Design Page.  Listing Columns are required so that you can view and seach for completed records in your applications.")
          Else
             ' When both are chosen, the form is sent first and the lookup tables after it.

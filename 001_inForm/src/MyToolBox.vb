@@ -112,7 +112,7 @@ Public Class MyToolBox
         Dim lb As ListBox = TryCast(sender, ListBox)
         ' Inset one pixel at the top and left, and shortened so the border's right and bottom
         ' edges stay inside the row.
-        Dim selectionRect As Rectangle = New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, e.Bounds.Width - 1, e.Bounds.Height - 2)
+        Dim selectionRect As Rectangle = New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, e.Bounds.Width - 2, e.Bounds.Height - 2)
 
         ' The highlight appears only after a hover or key has set lastSelectedIndex, so the first
         ' pointer selection draws plain.
@@ -162,12 +162,15 @@ Public Class MyToolBox
                     list.SelectedIndex = selectedIndex
                     list.Invalidate(list.GetItemRectangle(selectedIndex))
                 End If
+                ' Handled, so the list does not move the selection a second time.
+                e.Handled = True
             Case Keys.Down
                 If selectedIndex + 1 < list.Items.Count Then
                     selectedIndex += 1
                     list.SelectedIndex = selectedIndex
                     list.Invalidate(list.GetItemRectangle(selectedIndex))
                 End If
+                e.Handled = True
             Case Keys.Enter
         End Select
 

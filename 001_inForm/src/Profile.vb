@@ -94,9 +94,9 @@ Public Class Profile
             Dim m As Integer = t.ColsCount
             Dim c As Integer = Me.ColsCount
             Dim abc As Integer
-            For abc = m To c Step -1
-                t.DeleteCol(abc - 1)
-                abc = abc - 1
+            ' Deletes from the highest index down to ColsCount, as for the rows above.
+            For abc = m - 1 To c Step -1
+                t.DeleteCol(abc)
             Next
         End If
         ' The quotient is a Double and the Integer assignment rounds half to even: a width of 275
@@ -195,7 +195,8 @@ Public Class Profile
             Else
                 Ok.Text = CType(cell.Tag, panel_combobox).bbdefaultvalue
             End If
-            Ok.Font = F
+            ' The profile's font stays, with the bold, italic and underline the control had.
+            Ok.Font = New Drawing.Font(Ok.Font, F.Style)
             CType(cell.Tag, panel_combobox).bbcellwidth = CType(cell.Tag, panel_combobox).bbcellwidth
         End If
     End Sub

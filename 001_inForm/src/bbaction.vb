@@ -39,11 +39,11 @@ Public Class bbaction
         Get
             ' for 5, we must distinguesh between SHOW TARGET OBJECT and SHOW SUBFORM
             If type.ToLower = "show" Then
-                If Me.targetcontrol.controltype = "Sub Form" Then
+                If Me.targetcontrol IsNot Nothing AndAlso Me.targetcontrol.controltype = "Sub Form" Then
                     Return "showsubform"
                 End If
             ElseIf type.ToLower = "hide" Then
-                If Me.targetcontrol.controltype = "Sub Form" Then
+                If Me.targetcontrol IsNot Nothing AndAlso Me.targetcontrol.controltype = "Sub Form" Then
                     Return "hidesubform"
                 End If
             End If

@@ -120,7 +120,6 @@ Module EmailUtilities
                         regform_full = Application.StartupPath & "\emailforms\" & update_filename
                         File.Copy(filename, regform_full, True)
                     End If
-                    AddFailEmail(dFileName)
                     Dim message As New MailMessage(Main_Form.txt_smtp_fromaddress.Text, dFileName, subject, "")
                     message.IsBodyHtml = False
                     Dim attachment As New Attachment(regform_full)
@@ -177,11 +176,11 @@ Module EmailUtilities
                     If firstloop Then
                         If sendmode = EmailUtilities.filesendmode.Form Then
                             XMLFilename = Application.StartupPath & "\emailforms\" & "x-rimdevice_" & Main_Form.txt_formname2.Text & ".xml"
-                            FileUtilitiesEx.Saveappxml(XMLFilename, FileUtilitiesEx.IncludeLookuptables.Schema)
+                            If Not FileUtilitiesEx.Saveappxml(XMLFilename, FileUtilitiesEx.IncludeLookuptables.Schema) Then Exit Sub
                             XMLFilename = FileUtilitiesEx.TsZip(XMLFilename)
                         ElseIf sendmode = EmailUtilities.filesendmode.FormAndLookuptables Then
                             XMLFilename = Application.StartupPath & "\emailforms\" & "x-rimdevice_" & Main_Form.txt_formname2.Text & ".xml"
-                            FileUtilitiesEx.Saveappxml(XMLFilename, FileUtilitiesEx.IncludeLookuptables.Schema)
+                            If Not FileUtilitiesEx.Saveappxml(XMLFilename, FileUtilitiesEx.IncludeLookuptables.Schema) Then Exit Sub
                             XMLFilename = FileUtilitiesEx.TsZip(XMLFilename)
                         Else
                             XMLFilename = ""
@@ -209,9 +208,7 @@ Module EmailUtilities
                             End If
                         End If
                     End If
-                    ' The failure count is raised before every send attempt. A failed attempt
-                    ' raises it again in the handler, so each failure adds two.
-                    AddFailEmail(dFileName)
+                    ' A failed attempt raises the failure count in the handler.
                     Dim message As New MailMessage(Main_Form.txt_smtp_fromaddress.Text, dFileName, subject, "")
                     message.IsBodyHtml = False
                     If XMLFilename.Length > 0 Then
@@ -259,7 +256,13 @@ Module EmailUtilities
         If File.Exists(myfilepathstring) Then
             Dim reader As New StreamReader(myfilepathstring)
             Dim xml As New XmlSerializer(GetType(EmailSettings))
-            returnsettings = CType(xml.Deserialize(reader), EmailSettings)
+            Try
+                returnsettings = CType(xml.Deserialize(reader), EmailSettings)
+            Catch ex As InvalidOperationException
+                ' An older settings file is replaced with the form's settings, as savesettings
+                ' does.
+                returnsettings = GetSettings()
+            End Try
             reader.Close()
             reader.Dispose()
         Else
@@ -303,7 +306,8 @@ Module EmailUtilities
             Dim newmailman As Chilkat.MailMan = returnsettings.Pop.GetPop3Client
             If Not newmailman Is Nothing Then
                 Try
-                    newmailman.CheckMail()
+                    ' The mail library reports a failed connection or login as -1.
+                    If newmailman.CheckMail() = -1 Then Throw New Exception("The POP3 connection or login failed")
                     MsgBox("Test Succesfull!", MsgBoxStyle.Information)
                 Catch exc As Exception
                     MsgBox(exc.Message & ".  Please change the username, password or host to reflect the format of an email address.")
@@ -343,8 +347,9 @@ Module EmailUtilities
                 Dim newemailcount As Integer
                 Dim i As Integer
                 Dim incomingEmail As Chilkat.Email
-                ' A count below 1 leaves the loop empty.
+                ' A count of 0 leaves the loop empty; -1 is a failed connection or login.
                 newemailcount = newmailman.CheckMail()
+                If newemailcount = -1 Then Throw New Exception("The POP3 connection or login failed")
 
                 For i = 1 To newemailcount
                     ' POP3 message numbers start at 1. Only the header is fetched here, and the
@@ -363,13 +368,12 @@ Module EmailUtilities
                             If InStr(incomingfile, tempfilename) > 0 AndAlso IsPlainFileNameInFolder(Application.StartupPath & "\emailforms", incomingfile) Then
                                 incomingEmail.SaveAttachedFile(j, Application.StartupPath & "\emailforms")
                                 XMLfileLines = MergeCsv(lines, Application.StartupPath & "\emailforms\" & incomingfile, False)
+                                ' Only a message that was merged is deleted. Messages for other
+                                ' files, and messages with other subjects, stay on the server.
+                                newmailman.DeleteEmail(incomingEmail)
                                 Exit For
                             End If
                         Next
-                        ' Every message whose subject matched is deleted, even if none of its
-                        ' attachments were merged. Messages with other subjects stay on the
-                        ' server.
-                        newmailman.DeleteEmail(incomingEmail)
 
                     End If
 
@@ -455,15 +459,18 @@ Module EmailUtilities
     ''' <summary>
     ''' The stored file is loaded first so that fields not shown on the form, such as the failure
     ''' list, survive the save. If the file is in the older format, loadedsettings stays Nothing and
-    ''' a fresh object is saved instead.
+    ''' a fresh object is saved instead, from the form as it was before the older file was read
+    ''' onto it, and the form is given those settings back.
     ''' </summary>
     Public Sub savesettings()
         Dim loadedsettings As EmailSettings = Nothing
+        Dim formsettings As EmailSettings = GetSettings()
         loadsettings(loadedsettings)
         If Not loadedsettings Is Nothing Then
             savesettings(GetSettings(loadedsettings))
         Else
-            savesettings(GetSettings())
+            SetSettings(formsettings)
+            savesettings(formsettings)
         End If
     End Sub
     Public Sub savesettings(ByVal sets As EmailSettings)
@@ -480,15 +487,15 @@ Module EmailUtilities
     End Function
     Public Function GetSettings(ByVal sets As EmailSettings) As Object
         sets.Pop.Host = Main_Form.txt_pophost.Text
-        ' CInt throws if the port box does not hold a number. poptest and readmails both go
-        ' through here.
-        sets.Pop.Port = CInt(Main_Form.txt_popport.Text)
+        ' A port box that holds no number gives port 0. poptest and readmails both go through
+        ' here, and either port may still be empty.
+        sets.Pop.Port = CInt(Val(Main_Form.txt_popport.Text))
         sets.Pop.User = Main_Form.txt_popuser.Text
         sets.Pop.Password = Main_Form.txt_poppwd.Text
         sets.Pop.UseSsl = Main_Form.chk_popusessl.Checked
 
         sets.Smtp.Host = Main_Form.txt_smtphost.Text
-        sets.Smtp.Port = CInt(Main_Form.txt_smtpport.Text)
+        sets.Smtp.Port = CInt(Val(Main_Form.txt_smtpport.Text))
         sets.Smtp.User = Main_Form.txt_smtpuser.Text
         sets.Smtp.Password = Main_Form.txt_smtppwd.Text
         sets.Smtp.UseSsl = Main_Form.chk_smtpusessl.Checked
@@ -532,6 +539,7 @@ Module EmailUtilities
                 Dim xml As New XmlSerializer(GetType(EmailSettings))
                 sets = CType(xml.Deserialize(reader), EmailSettings)
             Catch ex As Exception
+                If Not reader Is Nothing Then reader.Close()
                 reader = New StreamReader(myfilepathstring)
                 Dim olderXML As New XmlSerializer(GetType(Settings_1_0_23))
                 Dim oldersets As Settings_1_0_23 = CType(olderXML.Deserialize(reader), Settings_1_0_23)

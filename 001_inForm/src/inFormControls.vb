@@ -24,8 +24,7 @@ Public Class inFormTextBox
 
     Public Overrides Property MaxLength() As Integer
         Get
-            ' Reads always give 1000, while a set value still reaches the base TextBox.
-            Return 1000
+            Return MyBase.MaxLength
         End Get
         Set(ByVal value As Integer)
             MyBase.MaxLength = value
@@ -87,6 +86,7 @@ Public Class SortingOrder
             btm = New Bitmap(ftp)
             Dim G As Graphics = e.Graphics
             If Not btm Is Nothing Then G.DrawImage(btm, 0, 0)
+            btm.Dispose()
             ftp.Close()
         Catch ex As Exception
         End Try

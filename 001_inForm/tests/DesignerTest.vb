@@ -124,6 +124,12 @@ Imports System.Reflection
         Dim f As Main_Form = Open("small.mff")
         Assert.AreEqual("BlackBerry Bold", f.ActiveProfile.DeviceType)
         Assert.AreEqual(4, f.Table1.ColsCount)
+        ' The generic profile keeps the first two columns, and gives a text box its font.
+        Using boxes As New MessageBoxes("Yes")
+            f.cb_DeviceChoise.SelectedIndex = 0
+        End Using
+        Assert.AreEqual(2, f.Table1.ColsCount)
+        Assert.AreEqual(10.25F, Cell(f, "Client").Control.Font.Size)
         f.LoadFile(True, DataFile("full.mff"))
         Assert.AreEqual("All BlackBerry Devices (Generic)", f.ActiveProfile.DeviceType)
         Assert.AreEqual(2, f.Table1.ColsCount)

@@ -80,6 +80,24 @@ Imports System.IO
             StringAssert.Contains("Subject: inform_new" & vbCrLf, mail.Value)
             StringAssert.Contains("x-rimdevice_Visit.xml.arh", mail.Value)
         Next
+        ' A send that went through is counted as no failure.
+        Assert.IsFalse(File.Exists(Path.Combine(folder, "smtpsettings.xml")))
+    End Sub
+
+    <Test()> Public Sub AnOlderSettingsFileKeepsTheEditsAndTakesAFailure()
+        Dim older As String = "<settings><smtpserver>old.example.com</smtpserver><port>25</port><ssl>false</ssl></settings>"
+        File.WriteAllText(Path.Combine(folder, "smtpsettings.xml"), older)
+        EmailUtilities.savesettings()
+        Dim f As Main_Form = DesignerTest.Designer()
+        Assert.AreEqual("127.0.0.1", f.txt_smtphost.Text)
+        StringAssert.Contains("<Host>127.0.0.1</Host>", File.ReadAllText(Path.Combine(folder, "smtpsettings.xml")))
+        File.WriteAllText(Path.Combine(folder, "smtpsettings.xml"), older)
+        smtp.Dispose()
+        Using boxes As New MessageBoxes()
+            EmailUtilities.sendmailsmtp(EmailUtilities.filesendmode.Form)
+            StringAssert.StartsWith("There was an error sending the form definition.", boxes.Texts(0))
+        End Using
+        StringAssert.Contains("<Email>a@example.com</Email>", File.ReadAllText(Path.Combine(folder, "smtpsettings.xml")))
     End Sub
 
     <Test()> Public Sub RecordsAreSentWithEachRecipientsOwnPin()
@@ -95,6 +113,7 @@ Imports System.IO
             StringAssert.Contains("x-rimdevicerecords.csv", mail.Value)
         Next
         subjects.Sort()
+        Assert.IsFalse(File.Exists(Path.Combine(folder, "smtpsettings.xml")))
         Assert.AreEqual({"a@example.com Subject: inform_csv_update_1111", "b@example.com Subject: inform_csv_update_2222"}, subjects.ToArray())
     End Sub
 
@@ -102,11 +121,13 @@ Imports System.IO
         Dim local As String = Path.Combine(folder, "visits.csv")
         File.WriteAllText(local, "update_rule,id,name" & vbCrLf & "u,1,Ann" & vbCrLf & "u,2,Bob" & vbCrLf)
         Dim update As String = "update_rule,id,name" & vbCrLf & "u,2,Bobby" & vbCrLf & "u,3,Cy" & vbCrLf & "u,1,Ann" & vbCrLf
-        Using pop As New Pop3Responder(Pop3Responder.Mail("hello", "other.csv", "a,b"), Pop3Responder.Mail("inform_csv_update_1111", "x-rimdevicevisits.csv", update))
+        Using pop As New Pop3Responder(Pop3Responder.Mail("hello", "other.csv", "a,b"), Pop3Responder.Mail("inform_csv_update_1111", "x-rimdevicevisits.csv", update), Pop3Responder.Mail("inform_csv_update_2222", "x-rimdeviceorders.csv", update))
             Dim f As Main_Form = DesignerTest.Designer()
             f.txt_pophost.Text = "127.0.0.1"
             f.chk_popusessl.Checked = False
             f.txt_popport.Text = CStr(pop.Port)
+            ' Only the POP settings are filled in.
+            f.txt_smtpport.Text = ""
             Using boxes As New MessageBoxes("Yes")
                 EmailUtilities.poptest()
                 EmailUtilities.readmails(local)
@@ -114,8 +135,10 @@ Imports System.IO
                 Assert.AreEqual(3, boxes.Texts.Count, String.Join("|", boxes.Texts))
                 Assert.AreEqual("1 new records, 1 merged records in file " & local, boxes.Texts(2), boxes.Texts(2))
             End Using
-            Assert.AreEqual(1, pop.Messages.Count)
+            ' The records for another file stay on the server.
+            Assert.AreEqual(2, pop.Messages.Count)
             StringAssert.StartsWith("From: device@example.com" & vbCrLf & "To: me@example.com" & vbCrLf & "Subject: hello", pop.Messages(0))
+            StringAssert.Contains("Subject: inform_csv_update_2222", pop.Messages(1))
         End Using
         Dim lines As String() = File.ReadAllLines(local)
         Assert.AreEqual("update_rule,id,name", lines(0))

@@ -23,6 +23,13 @@ Imports System.Xml
         Assert.AreEqual(3, kept.Table.Rows.Count)
         Assert.AreEqual("bolt", kept.Table.Rows(0)("Item"))
         Assert.AreEqual("2", kept.Table.Rows(2)("Count"))
+        ' A column whose name holds a space sorts as well.
+        Dim spaced As New LookupTable("Parts")
+        spaced.AddNewColumn("Part Desc")
+        spaced.Table.Rows.Add("nut")
+        spaced.Table.Rows.Add("bolt")
+        spaced.SmartSort(0)
+        Assert.AreEqual("bolt", spaced.Table.Rows(0)(0))
     End Sub
 
     <Test()> Public Sub TheGridKeepsItsPlaceholderLastAndDeletesTheChosenColumnAndRecord()

@@ -40,4 +40,23 @@ Imports System.Drawing.Design
         Assert.AreEqual("M", group.defaultvalue)
     End Sub
 
+    <Test()> Public Sub ARadioButtonWithoutAGroupOnAScreenStopsTheSaveAndTheSend()
+        Dim f As Main_Form = DesignerTest.Open("small.mff")
+        Dim fn As String = IO.Path.GetTempFileName()
+        Assert.IsTrue(f.savetofile(fn))
+        Dim saved As String = IO.File.ReadAllText(fn)
+        bbsubform.AddSubForm("Page3", True)
+        DesignerTest.Drop(f, New ToolboxItem(GetType(RadioButton)), f.Table1.GetCell(1, 1), DragDropEffects.All)
+        f.cb_Screens.SelectedIndex = 0
+        Using boxes As New MessageBoxes()
+            Assert.IsFalse(f.savetofile(fn))
+            Assert.AreEqual("STOP", FileUtilities.generateformxml(""))
+            Assert.AreEqual(2, boxes.Texts.Count, String.Join("|", boxes.Texts))
+        End Using
+        Assert.AreEqual(saved, IO.File.ReadAllText(fn))
+        Assert.AreEqual(0, f.cb_Screens.SelectedIndex)
+        IO.File.Delete(fn)
+        bbsubform.DeleteSubForm("Page3")
+    End Sub
+
 End Class

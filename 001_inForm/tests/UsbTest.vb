@@ -31,6 +31,8 @@ Imports System.IO
     <Test()> Public Sub TheFormAndItsTablesReachTheDevice()
         Dim f As Main_Form = DesignerTest.Open("full.mff")
         f.txt_usbpwd.Text = "pw"
+        CType(DesignerTest.Cell(f, "Label1").Tag, panel_combobox).bblabel = "Tom & Jerry"
+        f.lookuptablecoll.GetLookuptableByName("Cities").Table.Rows(0)(0) = "Rome, ""the city"""
         Using boxes As New MessageBoxes()
             Utilities.sendformusb()
             Utilities.sendlookupusb()
@@ -38,8 +40,13 @@ Imports System.IO
             StringAssert.StartsWith("The form should now be on your device.", boxes.Texts(0))
         End Using
         Dim forms As String() = Directory.GetFiles(device, "usbloader*.xml")
-        StringAssert.Contains("<name>Orders</name>", File.ReadAllText(forms(0)))
-        Assert.AreEqual("Name,Code", File.ReadAllLines(Path.Combine(device, "x-rimdevice_Cities.csv"))(0))
+        Dim sent As New Xml.XmlDocument
+        sent.Load(forms(0))
+        Assert.AreEqual("Orders", sent.SelectSingleNode("/form/name").InnerText)
+        Assert.AreEqual("Tom & Jerry", sent.SelectSingleNode("//text/value").InnerText)
+        Dim csv As String() = File.ReadAllLines(Path.Combine(device, "x-rimdevice_Cities.csv"))
+        Assert.AreEqual("Name,Code", csv(0))
+        StringAssert.StartsWith("""Rome, """"the city"""""",", csv(1))
     End Sub
 
     <Test()> Public Sub RecordsGoToTheDeviceAndComeBack()

@@ -61,6 +61,16 @@ Imports NUnit.Framework
 		ev.actions.Add(hide)
 		ev.actiontypescondition("hide") = bbcondition.Parse("Client=""x""")
 		Dialogs.Events_Management.Ensure(ev)
+		' A Show with no control picked is not added, and a quote typed as a value is taken out.
+		Dialogs.Events_Management.ComboBoxSelectAction.Text = "Show"
+		Dialogs.Events_Management.ListBoxControls.SelectedIndex = -1
+		Using boxes As New MessageBoxes()
+			DesignerTest.Click(Dialogs.Events_Management.ButtonActionCreate)
+			Dialogs.Events_Management.cb_value.Text = "a""b"
+			Assert.AreEqual(2, boxes.Texts.Count, String.Join("|", boxes.Texts))
+		End Using
+		Assert.AreEqual(1, ev.actions.Count)
+		Assert.AreEqual("ab", Dialogs.Events_Management.cb_value.Text)
 		DesignerTest.Reopen(f)
 		Dim kept As bbevent = Dialogs.FindEvent("Check")
 		Assert.AreEqual("Hide: Client", kept.actions(1).ToString())
