@@ -53,11 +53,12 @@ Partial Public Class Main_Form
         Return IsOption("/SaveClose")
     End Function
     Private Function GetFile2Save()
-        If IsOption("/SaveFileName") Then
-            Return GetOptionValue("/SaveFileName")
+        If IsOption("/SaveFileName:") Then
+            Return GetOptionValue("/SaveFileName:")
         Else
-            ' With no /SaveFileName option, the output name is the input name with "save"
-            ' appended. For example, "form.mff" becomes "form.mffsave".
+            ' With no /SaveFileName option, or one with no colon and so no name, the output name
+            ' is the input name with "save" appended. For example, "form.mff" becomes
+            ' "form.mffsave".
             Return My.Application.CommandLineArgs.Item(0) & "save"
         End If
     End Function

@@ -82,6 +82,11 @@ Imports System.Reflection
         Assert.AreEqual("True", doc.SelectSingleNode("//textbox/required").InnerText)
         Assert.AreEqual("Client", doc.SelectSingleNode("//listingcolumns/col1/var").InnerText)
         File.Delete(out)
+        ' An option with no colon names no file, so the output goes beside the input.
+        start.Arguments = """" & GetType(Main_Form).Assembly.Location & """ """ & DataFile("small.mff") & """ /SaveClose /SaveFileName"
+        Assert.IsTrue(Process.Start(start).WaitForExit(60000), "the program did not exit")
+        Assert.IsTrue(File.Exists(DataFile("small.mff") & "save"))
+        File.Delete(DataFile("small.mff") & "save")
     End Sub
 
     <Test()> Public Sub NewNamesComeFromTheTypeAndSkipTakenNames()
