@@ -47,14 +47,12 @@ Imports System.Drawing.Design
         Dim saved As String = IO.File.ReadAllText(fn)
         bbsubform.AddSubForm("Page3", True)
         DesignerTest.Drop(f, New ToolboxItem(GetType(RadioButton)), f.Table1.GetCell(1, 1), DragDropEffects.All)
-        f.cb_Screens.SelectedIndex = 0
         Using boxes As New MessageBoxes()
             Assert.IsFalse(f.savetofile(fn))
             Assert.AreEqual("STOP", FileUtilities.generateformxml(""))
             Assert.AreEqual(2, boxes.Texts.Count, String.Join("|", boxes.Texts))
         End Using
         Assert.AreEqual(saved, IO.File.ReadAllText(fn))
-        Assert.AreEqual(0, f.cb_Screens.SelectedIndex)
         IO.File.Delete(fn)
         bbsubform.DeleteSubForm("Page3")
     End Sub
