@@ -129,20 +129,22 @@ Public Class Events_Management
     Private Sub ButtonEventAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEventAdd.Click
         If Me.tb_event.Text <> "" Then
 
+            ' The stored name carries the sub-screen prefix, such as "Page2.Total", and the check
+            ' below compares that full name.
+            Dim evname As String
+            If ComboBox1.Text = "MAIN" Then
+                evname = Me.tb_event.Text
+            Else
+                evname = ComboBox1.Text + "." + Me.tb_event.Text
+            End If
             For Each i As bbevent In ListBoxEvents.Items
-                If IIf(ComboBox1.Text = "MAIN", "", ComboBox1.Text + ".") & Me.tb_event.Text = i.name Then
+                If evname = i.name Then
                     MsgBox("You already have an event defined with that name.  Please choose a different name")
                     ListBoxEvents.SelectedItem = i
                     Exit Sub
                 End If
             Next
-            ' The stored name carries the sub-screen prefix, such as "Page2.Total", and the check
-            ' above compares that full name.
-            If ComboBox1.Text = "MAIN" Then
-                Ensure(Me.tb_event.Text)
-            Else
-                Ensure(ComboBox1.Text + "." + Me.tb_event.Text)
-            End If
+            Ensure(evname)
 
             tb_event.Clear()
         Else

@@ -30,10 +30,11 @@ Module FileUtilitiesEx
     Public Function Saveappxml(ByVal fn As String, Optional ByVal IcldLkuptbls As IncludeLookuptables = IncludeLookuptables.DataAndSchema) As Boolean
         Dim writer As XmlTextWriter = Nothing
         Dim saved As Boolean = False
+        Dim tmpfn As String = fn & ".tmp"
         Dim i2 As Integer = Main_Form.cb_Screens.SelectedIndex
         Try
             'Create an XmlTextWriter to create the XML file
-            writer = New XmlTextWriter(fn & ".tmp", Nothing)
+            writer = New XmlTextWriter(tmpfn, Nothing)
             writer.Formatting = Formatting.Indented
             Dim i As Integer
             If (IcldLkuptbls = IncludeLookuptables.DataAndSchema) Then
@@ -65,8 +66,8 @@ Module FileUtilitiesEx
                 writer.Close()
             End If
         End Try
-        If saved Then File.Copy(fn & ".tmp", fn, True)
-        File.Delete(fn & ".tmp")
+        If saved Then File.Copy(tmpfn, fn, True)
+        File.Delete(tmpfn)
         ' i2 is the screen selected before the save, which a failed save may not have put back.
         ' Setting a different index first makes the second assignment a real change, so the screen
         ' selection handler runs again and the designer refreshes after the save. If the index is

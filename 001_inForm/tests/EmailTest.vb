@@ -8,13 +8,15 @@ Imports System.IO
 
     Private smtp As SmtpResponder
     Private folder As String
+    Private settings As String
 
     <SetUp()> Public Sub StartServer()
         smtp = New SmtpResponder()
         folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
+        settings = Path.Combine(folder, "smtpsettings.xml")
         ' The settings file lives beside the program; here it is kept in the test's own folder.
-        GetType(Main_Form).Assembly.GetType("inForm.EmailUtilities").GetField("myfilepathstring", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Path.Combine(folder, "smtpsettings.xml"))
+        GetType(Main_Form).Assembly.GetType("inForm.EmailUtilities").GetField("myfilepathstring", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, settings)
         Directory.CreateDirectory(Path.Combine(Application.StartupPath, "emailforms"))
         Dim f As Main_Form = DesignerTest.Open("small.mff")
         f.chk_smtpusessl.Checked = False
@@ -81,23 +83,23 @@ Imports System.IO
             StringAssert.Contains("x-rimdevice_Visit.xml.arh", mail.Value)
         Next
         ' A send that went through is counted as no failure.
-        Assert.IsFalse(File.Exists(Path.Combine(folder, "smtpsettings.xml")))
+        Assert.IsFalse(File.Exists(settings))
     End Sub
 
     <Test()> Public Sub AnOlderSettingsFileKeepsTheEditsAndTakesAFailure()
         Dim older As String = "<settings><smtpserver>old.example.com</smtpserver><port>25</port><ssl>false</ssl></settings>"
-        File.WriteAllText(Path.Combine(folder, "smtpsettings.xml"), older)
+        File.WriteAllText(settings, older)
         EmailUtilities.savesettings()
         Dim f As Main_Form = DesignerTest.Designer()
         Assert.AreEqual("127.0.0.1", f.txt_smtphost.Text)
-        StringAssert.Contains("<Host>127.0.0.1</Host>", File.ReadAllText(Path.Combine(folder, "smtpsettings.xml")))
-        File.WriteAllText(Path.Combine(folder, "smtpsettings.xml"), older)
+        StringAssert.Contains("<Host>127.0.0.1</Host>", File.ReadAllText(settings))
+        File.WriteAllText(settings, older)
         smtp.Dispose()
         Using boxes As New MessageBoxes()
             EmailUtilities.sendmailsmtp(EmailUtilities.filesendmode.Form)
             StringAssert.StartsWith("There was an error sending the form definition.", boxes.Texts(0))
         End Using
-        StringAssert.Contains("<Email>a@example.com</Email>", File.ReadAllText(Path.Combine(folder, "smtpsettings.xml")))
+        StringAssert.Contains("<Email>a@example.com</Email>", File.ReadAllText(settings))
     End Sub
 
     <Test()> Public Sub RecordsAreSentWithEachRecipientsOwnPin()
@@ -113,7 +115,7 @@ Imports System.IO
             StringAssert.Contains("x-rimdevicerecords.csv", mail.Value)
         Next
         subjects.Sort()
-        Assert.IsFalse(File.Exists(Path.Combine(folder, "smtpsettings.xml")))
+        Assert.IsFalse(File.Exists(settings))
         Assert.AreEqual({"a@example.com Subject: inform_csv_update_1111", "b@example.com Subject: inform_csv_update_2222"}, subjects.ToArray())
     End Sub
 
