@@ -136,7 +136,7 @@ namespace SplitterTable
 					if (row_w > w)
 						w = row_w;
 				}
-				return w + ColsCount * cellSpasing + tablePadding * 2 + 2 + 3;
+				return w + ColsCount * cellSpasing + tablePadding * 2 + tableWidthBorder;
 			}
 		}
 
@@ -442,7 +442,7 @@ namespace SplitterTable
 									// and border, then the text is restored and the wrapped lines
 									// are drawn on top, so the single-line rendering never
 									// overlaps the wrapped one.
-									string strText = (string)cnt_control.Text.Clone();
+									string strText = cnt_control.Text;
 									cnt_control.Text = "";
 									cnt_control.DrawToBitmap(bitm, new Rectangle(0, 0, width, height));
 									cnt_control.Text = strText;
@@ -522,9 +522,9 @@ namespace SplitterTable
 					}
 				}
 				// рисуем рамки, чтобы различать соседние ячейки
-				for (int c1 = 0; c1 < cols_count; c1++)
+				for (int col = 0; col < cols_count; col++)
 				{
-					TableCell cell = GetCell(cnt, c1);
+					TableCell cell = GetCell(cnt, col);
 					if (cell != null)
 					{
 						Rectangle rec_cell = new Rectangle(cell.X - HScroll.Value, cell.Y - VScroll.Value, cell.Width, rheights[cnt]);
@@ -550,12 +550,12 @@ namespace SplitterTable
 			// held, matching FixSeletedCellWidth, which also ignores it when Shift is held.
 			if (VFixer > 0 && !IsShiftPressed)
 			{
-				int ql = VFixer - HScroll.Value;
+				int fixer_x = VFixer - HScroll.Value;
 				using (Pen guide = new Pen(VFixerColor, 2))
-					g.DrawLine(guide, new Point(ql, 0), new Point(ql, this.Size.Height));
+					g.DrawLine(guide, new Point(fixer_x, 0), new Point(fixer_x, this.Size.Height));
 			}
 
-			//check _hasstructurealStructuralChanges
+			//check _HasStructuralChanges
 			if (_HasStructuralChanges)
 			{
 				Preparedistwidths();
@@ -591,22 +591,22 @@ namespace SplitterTable
 					toolbar_item = objs as ToolboxItem;
 				}
 				Point pf = PointToClient(new Point(e.X, e.Y));
-				TableCell selecte_cell = FindCell(pf.X, pf.Y);
+				TableCell target_cell = FindCell(pf.X, pf.Y);
 				// Move case: the control is set on the target first, and the source is cleared
 				// only if the target accepted it, so a refused DelControl leaves both cells
 				// unchanged.
-				if (toolbar_item == null && selecte_cell != null)
+				if (toolbar_item == null && target_cell != null)
 				{
 					if (cell != null)
 					{
-						if (cell.ColIndex != selecte_cell.ColIndex || cell.RowIndex != selecte_cell.RowIndex)
+						if (cell.ColIndex != target_cell.ColIndex || cell.RowIndex != target_cell.RowIndex)
 						{
 							Control cnt = cell.Control;
-							if (!SetControl(cnt, selecte_cell)) return;
+							if (!SetControl(cnt, target_cell)) return;
 							SetControl(null, cell);
 							if (CellDraged != null)
 							{
-								CellDraged(selecte_cell, cell.Tag);
+								CellDraged(target_cell, cell.Tag);
 							}
 							// The source tag is cleared after CellDraged so that handler still
 							// receives the old tag.
@@ -622,40 +622,40 @@ namespace SplitterTable
 						// Data from another program, such as text or files, is no control and is
 						// not dropped.
 						Control cnt = objs as Control;
-						if (cnt == null || !SetControl(cnt, selecte_cell)) return;
+						if (cnt == null || !SetControl(cnt, target_cell)) return;
 						if (CellDraged != null)
 						{
-							CellDraged(selecte_cell, null);
+							CellDraged(target_cell, null);
 						}
 						if (CellSelected != null)
 						{
-							CellSelected(selecte_cell);
+							CellSelected(target_cell);
 						}
 					}
-					SelectedCell = selecte_cell;
+					SelectedCell = target_cell;
 					Invalidate();
 					Refresh();
 				}
-				if (toolbar_item != null && selecte_cell != null)
+				if (toolbar_item != null && target_cell != null)
 				{
 					// Created from the item's type directly: without a designer host, CreateComponents
 					// throws on Mono.
 					Control cnt = (Control)Activator.CreateInstance(Type.GetType(toolbar_item.TypeName + ", " + toolbar_item.AssemblyName.FullName));
-					if (!SetControl(cnt, selecte_cell)) return;
+					if (!SetControl(cnt, target_cell)) return;
 					if (CellDraged != null)
 					{
-						CellDraged(selecte_cell, null);
+						CellDraged(target_cell, null);
 					}
 					// A copy creates a new control of the same type through ToolboxItem, then
 					// raises CopyCell with the source tag so the handler can duplicate its
 					// settings.
 					if (e.AllowedEffect == DragDropEffects.Copy)
 					{
-						if (CopyCell != null && cell != null) CopyCell(selecte_cell, cell.Tag);
+						if (CopyCell != null && cell != null) CopyCell(target_cell, cell.Tag);
 					}
 					if (CellSelected != null)
 					{
-						CellSelected(selecte_cell);
+						CellSelected(target_cell);
 					}
 					Invalidate();
 					Refresh();
@@ -683,10 +683,10 @@ namespace SplitterTable
 		{
 			base.OnDragOver(e);
 			Point pf = PointToClient(new Point(e.X, e.Y));
-			TableCell selecte_cell = FindCell(pf.X, pf.Y);
-			if (selecte_cell != SelectedCell)
+			TableCell target_cell = FindCell(pf.X, pf.Y);
+			if (target_cell != SelectedCell)
 			{
-				SelectedCell = selecte_cell;
+				SelectedCell = target_cell;
 				Invalidate();
 			}
 		}
