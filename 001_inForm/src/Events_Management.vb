@@ -10,7 +10,7 @@ Public Class Events_Management
 
         ' "MAIN" means no sub-screen. ButtonEventAdd_Click gives events created under it no
         ' prefix.
-        ComboBox1.Text = "MAIN"
+        ComboBox1.Text = Main_Form.TreeMainFormText
 
 
         'this is ugly, but it populates the selected list from the combobox
@@ -132,7 +132,7 @@ Public Class Events_Management
             ' The stored name carries the sub-screen prefix, such as "Page2.Total", and the check
             ' below compares that full name.
             Dim evname As String
-            If ComboBox1.Text = "MAIN" Then
+            If ComboBox1.Text = Main_Form.TreeMainFormText Then
                 evname = Me.tb_event.Text
             Else
                 evname = ComboBox1.Text + "." + Me.tb_event.Text

@@ -453,7 +453,6 @@ Module FileUtilities
         ' to Count-1 are filled. An entry left Nothing marks a cell GetCell did not return, and it
         ' produces no <column> at all.
         Dim Panelcontrols2(t.RowsCount, t.ColsCount) As panel_combobox 'm-am folosit de un panel control 2 pentru ca nu imi intra textul in xml
-        Dim newpanel_combobox As panel_combobox
 
 
         control_count_current_row = 0
@@ -1002,23 +1001,23 @@ there_is_a_weird_radiobutton_in_the_form:
 
 
                             r.Read()
-                            Dim tmp_easyload As Boolean = False
+                            Dim reachedend As Boolean = False
 
                             ' The child loop stops at the first node named like a control element,
                             ' which is the control's own end tag. "text" is excluded for buttons
                             ' and text links because <text> is a child of theirs but the whole
                             ' element of a label. A new child element that shares a control's name
                             ' needs the same exception here.
-                            While Not tmp_easyload
+                            While Not reachedend
 
-                                tmp_easyload = False
+                                reachedend = False
 
                                 Select Case r.Name
                                     Case "textbox", "optionradio", "combobox", "hl", "chkbox", "numberbox", "date", "time", _
                                          "button", "textlink", "image", "location", "voice"
-                                        tmp_easyload = True
+                                        reachedend = True
                                     Case "text"
-                                        If my_panel_combobox.bbtype <> "Button" And my_panel_combobox.bbtype <> "Text Link" Then tmp_easyload = True
+                                        If my_panel_combobox.bbtype <> "Button" And my_panel_combobox.bbtype <> "Text Link" Then reachedend = True
                                 End Select
 
                                 If r.Name = "name" Then
@@ -1436,7 +1435,7 @@ there_is_a_weird_radiobutton_in_the_form:
                         openformelement(r, column_name, controlx, controly, formname)
                     End If
 
-                    If r.Name = "event" And Not formname = "MAIN" Then
+                    If r.Name = "event" And Not formname = Main_Form.TreeMainFormText Then
                         Dim snew As New bbevent
                         r.Read()
                         While Not r.Name = "event"

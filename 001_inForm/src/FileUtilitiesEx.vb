@@ -936,7 +936,6 @@ Module FileUtilitiesEx
         Try
             Using zip As Ionic.Zip.ZipFile = New Ionic.Zip.ZipFile()
                 zip.AddFile(filename, "")
-                Dim fn As String = filename.Substring(filename.LastIndexOf("\"c) + 1)
                 zip.Save(filename & ".arh")
                 Return filename & ".arh"
             End Using

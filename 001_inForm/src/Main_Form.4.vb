@@ -11,8 +11,6 @@ Imports Ionic.Zip
 
 Imports SplitterTable
 
-Imports ChilkatDotNet2
-
 Partial Public Class Main_Form
     Inherits Form
 

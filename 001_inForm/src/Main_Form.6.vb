@@ -417,14 +417,14 @@ Partial Public Class Main_Form
     ''' width, and has a white selection color so selecting it shows no highlight.
     ''' </summary>
     Private Sub AddNewColumn()
-        Dim AddNewCoil As New DataGridViewColumn(New DataGridViewTextBoxCell)
-        AddNewCoil.HeaderCell.Style.Font = New Font(Me.Font, FontStyle.Italic)
-        AddNewCoil.HeaderText = "Add New Column"
-        AddNewCoil.ReadOnly = True
-        AddNewCoil.MinimumWidth = 100
-        AddNewCoil.Resizable = DataGridViewTriState.[False]
-        AddNewCoil.DefaultCellStyle.SelectionBackColor = Color.White
-        DataGridViewLookupTable.Columns.Add(AddNewCoil)
+        Dim AddNewCol As New DataGridViewColumn(New DataGridViewTextBoxCell)
+        AddNewCol.HeaderCell.Style.Font = New Font(Me.Font, FontStyle.Italic)
+        AddNewCol.HeaderText = "Add New Column"
+        AddNewCol.ReadOnly = True
+        AddNewCol.MinimumWidth = 100
+        AddNewCol.Resizable = DataGridViewTriState.[False]
+        AddNewCol.DefaultCellStyle.SelectionBackColor = Color.White
+        DataGridViewLookupTable.Columns.Add(AddNewCol)
     End Sub
 
     Private Sub DeleteSeletedRows()

@@ -54,8 +54,6 @@ Public Class MyToolBox
         pointer.Bitmap = New Bitmap(16, 16)
 
         FillToolbox()
-
-        Dim lb As ListBox = TryCast(Me.tabpanel.Controls(0), ListBox)
     End Sub
 
     Private Sub FillToolbox()
@@ -196,7 +194,7 @@ Public Class MyToolBox
             Dim SelectedLabel As Object = list.Items(list.SelectedIndex)
             ' The ToolboxItem itself is the drag data, with every effect allowed. DoDragDrop
             ' blocks until the drop ends.
-            Dim result As DragDropEffects = list.DoDragDrop(SelectedLabel, DragDropEffects.All)
+            list.DoDragDrop(SelectedLabel, DragDropEffects.All)
         End If
     End Sub
 

@@ -74,17 +74,15 @@ Public Class Profile
     Public Sub AplyProfile(ByVal t As SplitterTable.Table)
         Dim table As SplitterTable.Table = t
         table.Size = New Size(Me.FormWidth, Me.FormHeight)
-        Dim newCellsWidth As Integer
         If (Me.RowsCount > t.RowsCount) Then
             t.AddRows(Me.RowsCount - t.RowsCount)
         ElseIf (Me.RowsCount < t.RowsCount) Then
             Dim m As Integer = t.RowsCount
             Dim c As Integer = Me.RowsCount
-            Dim abc As Integer
             ' Deletes from the highest index down to RowsCount so rows still to be deleted are not
             ' shifted by earlier removals. Example: 16 rows down to 10 deletes rows 15 through 10.
-            For abc = m - 1 To c Step -1
-                t.DeleteRow(abc, False)
+            For i As Integer = m - 1 To c Step -1
+                t.DeleteRow(i, False)
             Next
         End If
 
@@ -93,10 +91,9 @@ Public Class Profile
         ElseIf (Me.ColsCount < t.ColsCount) Then
             Dim m As Integer = t.ColsCount
             Dim c As Integer = Me.ColsCount
-            Dim abc As Integer
             ' Deletes from the highest index down to ColsCount, as for the rows above.
-            For abc = m - 1 To c Step -1
-                t.DeleteCol(abc)
+            For i As Integer = m - 1 To c Step -1
+                t.DeleteCol(i)
             Next
         End If
         ' The quotient is a Double and the Integer assignment rounds half to even: a width of 275
@@ -134,56 +131,56 @@ Public Class Profile
     ''' bbdefaultvalue is read unconditionally; Nothing or another type throws.
     ''' </summary>
     Public Sub ApplyToCell(ByVal cell As TableCell)
-        Dim Ok As Control = cell.Control
-        If (Not Ok Is Nothing) Then
-            Dim name As String = Ok.GetType.Name
+        Dim ctrl As Control = cell.Control
+        If (Not ctrl Is Nothing) Then
+            Dim name As String = ctrl.GetType.Name
             ' txt starts as the control's own text, so types without a profile default (CheckBox,
             ' RadioButton, LineControl and unmatched types) keep their text.
-            Dim txt As String = Ok.Text
-            Dim F As Drawing.Font = Ok.Font
+            Dim txt As String = ctrl.Text
+            Dim oldfont As Drawing.Font = ctrl.Font
             ' Matches the runtime type's short name, case-sensitively, so a subclass with another
             ' name gets no profile sizing.
             Select Case name
                 Case "Label"
-                    Ok.Font = Me.LableFont
+                    ctrl.Font = Me.LableFont
                     txt = Me.LableDefaultText
-                    TryCast(Ok, Windows.Forms.Label).TextAlign = ContentAlignment.MiddleLeft
+                    TryCast(ctrl, Windows.Forms.Label).TextAlign = ContentAlignment.MiddleLeft
                 Case "TextBox"
-                    Ok.Font = Me.TextboxFont
+                    ctrl.Font = Me.TextboxFont
                     txt = Me.TextboxDefaultText
-                    Ok.Height = Me.TextboxHeigth
+                    ctrl.Height = Me.TextboxHeigth
                 Case "Numberbox"
-                    Ok.Font = Me.NumberboxFont
+                    ctrl.Font = Me.NumberboxFont
                     txt = Me.NumberboxDefaultText
-                    Ok.Height = Me.NumberboxHeigth
+                    ctrl.Height = Me.NumberboxHeigth
                 Case "CheckBox"
-                    Ok.Font = Me.CheckboxFont
+                    ctrl.Font = Me.CheckboxFont
                 Case "RadioButton"
-                    Ok.Font = Me.RadiobuttonFont
+                    ctrl.Font = Me.RadiobuttonFont
                 Case "Button"
-                    Ok.Font = Me.ButtonFont
+                    ctrl.Font = Me.ButtonFont
                     txt = Me.ButtonDefaultText
                     ' Height properties are String-typed; CType parses them back to Integer here.
-                    Ok.Height = CType(Me.ButtonHeigth, Integer)
+                    ctrl.Height = CType(Me.ButtonHeigth, Integer)
                 Case "LinkLabel"
-                    Ok.Font = Me.TextLinkFont
+                    ctrl.Font = Me.TextLinkFont
                     txt = Me.TextLinkDefaultText
-                    TryCast(Ok, LinkLabel).TextAlign = ContentAlignment.MiddleLeft
+                    TryCast(ctrl, LinkLabel).TextAlign = ContentAlignment.MiddleLeft
                 Case "DateControl"
-                    Ok.Font = Me.DateFont
+                    ctrl.Font = Me.DateFont
                     ' Date and time texts come from shared properties, so every profile shows the
                     ' same placeholder format.
                     txt = Profile.DateDefaultText
-                    Ok.Height = CType(Me.DateHeigth, Integer)
+                    ctrl.Height = CType(Me.DateHeigth, Integer)
                 Case "Time"
-                    Ok.Font = Me.TimeFont
+                    ctrl.Font = Me.TimeFont
                     txt = Profile.TimeDefaultText
-                    Ok.Height = CType(Me.TimeHeigth, Integer)
+                    ctrl.Height = CType(Me.TimeHeigth, Integer)
                 Case "LineControl"
                     ' Line controls get a fixed 10-pixel cell height regardless of profile.
                     cell.Height = 10
                 Case "ComboBox"
-                    Ok.Font = Me.SelectboxFont
+                    ctrl.Font = Me.SelectboxFont
                     txt = Me.SelectboxDefaultText
                     ' For combo boxes the profile height goes to the cell, not to the control.
                     cell.Height = CType(Me.SelectboxHeigth, Integer)
@@ -191,12 +188,12 @@ Public Class Profile
             ' A non-empty bbdefaultvalue on the cell's panel_combobox wins over the profile
             ' default text.
             If String.IsNullOrEmpty(CType(cell.Tag, panel_combobox).bbdefaultvalue) Then
-                Ok.Text = txt
+                ctrl.Text = txt
             Else
-                Ok.Text = CType(cell.Tag, panel_combobox).bbdefaultvalue
+                ctrl.Text = CType(cell.Tag, panel_combobox).bbdefaultvalue
             End If
             ' The profile's font stays, with the bold, italic and underline the control had.
-            Ok.Font = New Drawing.Font(Ok.Font, F.Style)
+            ctrl.Font = New Drawing.Font(ctrl.Font, oldfont.Style)
             CType(cell.Tag, panel_combobox).bbcellwidth = CType(cell.Tag, panel_combobox).bbcellwidth
         End If
     End Sub

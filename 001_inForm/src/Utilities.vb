@@ -28,7 +28,6 @@ Module Utilities
         Dim chr As String, ii As Short
         ' The length is held in a Short, so the input must be at most 32767 characters.
         Dim newtxt As String = "", lngLen As Short
-        Dim i As Integer = 1
 
         ' get length of column
         lngLen = Len(txt)
@@ -82,7 +81,6 @@ Module Utilities
 
         procStart.FileName = Application.StartupPath & "\USBClient.exe"
 
-        Dim lproc As Integer
         Dim i As Integer
 
         Dim filenamenode As String = Path.GetFileName(filenamewithpath)
@@ -105,7 +103,6 @@ Module Utilities
 
         ' Start the process which sidechannels with the desktop manager
         objProcess = Process.Start(procStart)
-        lproc = objProcess.Id
         objProcess.WaitForExit()
 
         ' -1 stays only if the process has not exited, and ShowProcessResult reports it as a
@@ -171,10 +168,8 @@ Module Utilities
             ' Start the process which sidechannels with the desktop manager
             objProcess2 = Process.Start(procStart)
 
-            Dim lproc As Integer
             Dim i As Integer
 
-            lproc = objProcess2.Id
             objProcess2.WaitForExit()
 
             i = -1
@@ -208,11 +203,9 @@ Module Utilities
         procStart.UseShellExecute = False
         procStart.FileName = Application.StartupPath & "\USBClient.exe"
 
-        Dim lproc As Integer
         Dim i As Integer
 
         Dim xmlfilename As String = "usbloader" & xmlfile & ".xml "
-        Dim xmlfilenamequoted As String = xmlfilename
 
         ' A "STOP" result ends the send before any file is written or the helper is started.
         If FileUtilities.generateformxml("") = "STOP" Then
@@ -233,7 +226,6 @@ Module Utilities
         ' Start the process which sidechannels with the desktop manager
         objProcess = Process.Start(procStart)
 
-        lproc = objProcess.Id
         objProcess.WaitForExit()
 
         i = -1

@@ -35,7 +35,7 @@ Module EmailUtilities
         If Len(parameters) Then Mid(parameters, 1, 1) = "?"
         Dim url As String = "mailto:" & mail_to & parameters
         ' This only opens a mailto link in the default mail program. Nothing is sent from here.
-        Utilities.ShellExecute(Main_Form.Handle.ToInt32, "open", url, Nothing, Nothing, 1)
+        Utilities.ShellExecute(Main_Form.Handle.ToInt32, "open", url, Nothing, Nothing, Utilities.SW_SHOWNORMAL)
     End Sub
 
     Public Sub smtptest()
@@ -149,7 +149,6 @@ Module EmailUtilities
     ''' </summary>
     Sub sendmailsmtp(ByVal sendmode As EmailUtilities.filesendmode)
         Dim progress As New inForm_sending
-        Dim regform_full As String
         If Main_Form.lb_recepients.Items.Count = 0 Then
             MsgBox("You Must Enter an email address for at least one device to send the form to!")
         ElseIf Main_Form.txt_smtp_fromaddress.Text = "" Then

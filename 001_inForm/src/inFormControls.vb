@@ -82,12 +82,12 @@ Public Class SortingOrder
         ' its arrow.
         Try
             ' The resource name comes from Order, for example "inForm.SortDescending.bmp".
-            Dim ftp As IO.Stream = asm.GetManifestResourceStream("inForm.Sort" & Order & ".bmp")
-            btm = New Bitmap(ftp)
+            Dim stream As IO.Stream = asm.GetManifestResourceStream("inForm.Sort" & Order & ".bmp")
+            btm = New Bitmap(stream)
             Dim G As Graphics = e.Graphics
             If Not btm Is Nothing Then G.DrawImage(btm, 0, 0)
             btm.Dispose()
-            ftp.Close()
+            stream.Close()
         Catch ex As Exception
         End Try
     End Sub
