@@ -5,7 +5,7 @@ Imports System.Drawing.Design
 Imports System.Reflection
 
 ''' <summary>
-''' The designer's own jobs, run through the program's default Main_Form as the program joins it.
+''' The designer's own jobs, run on the program's default Main_Form as the program starts it.
 ''' </summary>
 <TestFixture()> Public Class DesignerTest
 
