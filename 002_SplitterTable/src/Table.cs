@@ -33,11 +33,8 @@ namespace SplitterTable
 		public event dCellDraged CopyCell;
 		#endregion
 
-		#region private variable
-		private readonly Color selectedColor = Color.Blue;
-		#endregion
-
 		#region private variables
+		private readonly Color selectedColor = Color.Blue;
 
 		private const int tableHeightBorder = 26;
 		private const int tableWidthBorder = 5;
