@@ -102,9 +102,9 @@ Public Class Events_Management
             ListBoxEvents.Items.Add(ev1)
         Else
             ListBoxEvents.Items.RemoveAt(idx)
-            ListBoxEvents.Items.Insert(idx, CType(ev1, Object))
+            ListBoxEvents.Items.Insert(idx, ev1)
         End If
-        ListBoxEvents.SelectedItem = CType(ev1, Object)
+        ListBoxEvents.SelectedItem = ev1
     End Sub
 
     Private Sub ListBoxEvents_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxEvents.SelectedIndexChanged

@@ -464,7 +464,7 @@ Module FileUtilities
                 If Not mycell Is Nothing Then
                     cell_control = mycell.Control
                     If Not IsNothing(cell_control) Then
-                        Dim newcontrol As New panel_combobox
+                        Dim newcontrol As panel_combobox
                         ' The cell's Tag holds the panel_combobox that openfile attaches when it
                         ' loads a control, and that is the object read here.
                         newcontrol = CType(mycell.Tag, panel_combobox)

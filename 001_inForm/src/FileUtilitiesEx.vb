@@ -440,7 +440,7 @@ Module FileUtilitiesEx
                 If Not currentCell Is Nothing Then ' Checking if there is no cell due to merge (in this case there is no need to process this cell) 
                     thiscontrol = currentCell.Control ' Getting cell's control to continue work with it
                     If Not IsNothing(thiscontrol) Then
-                        Dim cp As New panel_combobox  ' If we have contol (not empty cell) than get information from its Tag  (each cell has a Tag that contains information about corresponding control)
+                        Dim cp As panel_combobox  ' If we have contol (not empty cell) than get information from its Tag  (each cell has a Tag that contains information about corresponding control)
                         cp = CType(currentCell.Tag, panel_combobox)
                         tmppanel(i, j) = cp
                         controlCounter += 1

@@ -65,23 +65,23 @@ Public Class LookupTable
         If IsAllNumeric(ColId) Then
             ' Pairs each row index with its value as a Double. For example, "10" and "9" sort as
             ' 9, 10 rather than as text.
-            Dim MaxrowIndex = New DataTable()
-            MaxrowIndex.Columns.Add("Position", GetType(System.Int32))
-            MaxrowIndex.Columns.Add("Value", GetType(System.Double))
+            Dim rowValues = New DataTable()
+            rowValues.Columns.Add("Position", GetType(System.Int32))
+            rowValues.Columns.Add("Value", GetType(System.Double))
             Dim dataArray As Object() = New Object(1) {}
             For i As Integer = 0 To tmpTable.Rows.Count - 1
                 dataArray(0) = i
                 dataArray(1) = tmpTable.Rows(i)(ColId)
-                MaxrowIndex.LoadDataRow(dataArray, True)
+                rowValues.LoadDataRow(dataArray, True)
             Next
             If IsDesc Then
-                MaxrowIndex.DefaultView.Sort = "Value DESC"
+                rowValues.DefaultView.Sort = "Value DESC"
             Else
-                MaxrowIndex.DefaultView.Sort = "Value"
+                rowValues.DefaultView.Sort = "Value"
             End If
             _Table.Rows.Clear()
-            For i As Integer = 0 To MaxrowIndex.DefaultView.Count - 1
-                _Table.ImportRow(tmpTable.Rows(CInt(MaxrowIndex.DefaultView(i).Row(0))))
+            For i As Integer = 0 To rowValues.DefaultView.Count - 1
+                _Table.ImportRow(tmpTable.Rows(CInt(rowValues.DefaultView(i).Row(0))))
             Next
         Else
             If IsDesc Then

@@ -187,7 +187,7 @@ Partial Public Class Main_Form
                     ' removals have used up the items.
                     For j = 1 To x
                         If j > x Then Exit For
-                        Dim thisaction As New bbaction
+                        Dim thisaction As bbaction
                         thisaction = CType(Events_Management.ListBoxEvents.Items(i).actions.item(j), bbaction)
 
                         'get the action that is associated with my control

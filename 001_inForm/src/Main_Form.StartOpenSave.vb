@@ -437,7 +437,7 @@ Partial Public Class Main_Form
         For i = 0 To controlpanel.Controls.Count - 1
 
 
-            Dim htmp As New panel_combobox
+            Dim htmp As panel_combobox
             ' Every control in controlpanel must be a panel_combobox, or DirectCast throws.
             htmp = DirectCast(controlpanel.Controls.Item(i), panel_combobox)
             htmp.rerender()

@@ -12,7 +12,7 @@ Partial Class SplashScreen1
 		End If
 		MyBase.Dispose(disposing)
 	End Sub
-	Friend WithEvents thing As System.Windows.Forms.Label
+	Friend WithEvents ApplicationTitle As System.Windows.Forms.Label
 	Friend WithEvents Version As System.Windows.Forms.Label
 	Friend WithEvents Copyright As System.Windows.Forms.Label
 	Friend WithEvents MainLayoutPanel As System.Windows.Forms.TableLayoutPanel
@@ -31,7 +31,7 @@ Partial Class SplashScreen1
 		Me.DetailsLayoutPanel = New System.Windows.Forms.TableLayoutPanel
 		Me.Version = New System.Windows.Forms.Label
 		Me.Copyright = New System.Windows.Forms.Label
-		Me.thing = New System.Windows.Forms.Label
+		Me.ApplicationTitle = New System.Windows.Forms.Label
 		Me.MainLayoutPanel.SuspendLayout()
 		Me.DetailsLayoutPanel.SuspendLayout()
 		Me.SuspendLayout()
@@ -44,7 +44,7 @@ Partial Class SplashScreen1
 		Me.MainLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 243.0!))
 		Me.MainLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 100.0!))
 		Me.MainLayoutPanel.Controls.Add(Me.DetailsLayoutPanel, 1, 1)
-		Me.MainLayoutPanel.Controls.Add(Me.thing, 1, 0)
+		Me.MainLayoutPanel.Controls.Add(Me.ApplicationTitle, 1, 0)
 		Me.MainLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
 		Me.MainLayoutPanel.Location = New System.Drawing.Point(0, 0)
 		Me.MainLayoutPanel.Name = "MainLayoutPanel"
@@ -91,17 +91,17 @@ Partial Class SplashScreen1
 		Me.Copyright.TabIndex = 2
 		Me.Copyright.Text = "Copyright"
 		'
-		'thing
+		'ApplicationTitle
 		'
-		Me.thing.Anchor = System.Windows.Forms.AnchorStyles.None
-		Me.thing.BackColor = System.Drawing.Color.Transparent
-		Me.thing.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.thing.Location = New System.Drawing.Point(246, 10)
-		Me.thing.Name = "thing"
-		Me.thing.Size = New System.Drawing.Size(247, 198)
-		Me.thing.TabIndex = 0
-		Me.thing.Text = "inForm - BlackBerry Edition"
-		Me.thing.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+		Me.ApplicationTitle.Anchor = System.Windows.Forms.AnchorStyles.None
+		Me.ApplicationTitle.BackColor = System.Drawing.Color.Transparent
+		Me.ApplicationTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.ApplicationTitle.Location = New System.Drawing.Point(246, 10)
+		Me.ApplicationTitle.Name = "ApplicationTitle"
+		Me.ApplicationTitle.Size = New System.Drawing.Size(247, 198)
+		Me.ApplicationTitle.TabIndex = 0
+		Me.ApplicationTitle.Text = "inForm - BlackBerry Edition"
+		Me.ApplicationTitle.TextAlign = System.Drawing.ContentAlignment.BottomLeft
 		'
 		'SplashScreen1
 		'

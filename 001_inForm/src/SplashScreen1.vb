@@ -17,10 +17,10 @@ Public NotInheritable Class SplashScreen1
 		' the Title property will be set to the name of the application executable.
 		' (e.g. "HelpAbout.exe")
 		If My.Application.Info.Title <> "" Then
-			thing.Text = My.Application.Info.Title
+			ApplicationTitle.Text = My.Application.Info.Title
 		Else
 			' An empty Title falls back to the assembly name, with any extension stripped.
-			thing.Text = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
+			ApplicationTitle.Text = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
 		End If
 
 		' Initialize the version label.
